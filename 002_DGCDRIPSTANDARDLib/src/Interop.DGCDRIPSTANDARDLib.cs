@@ -1,0 +1,371 @@
+namespace DGCDRIPSTANDARDLib {
+    [System.Runtime.InteropServices.ClassInterfaceAttribute(System.Runtime.InteropServices.ClassInterfaceType.None)]
+    internal sealed class _DDGCDRipStandardEvents_SinkHelper : _DDGCDRipStandardEvents {
+        public _DDGCDRipStandardEvents_TimeLeftEventHandler m_TimeLeftDelegate;
+        public _DDGCDRipStandardEvents_PercentDoneEventHandler m_PercentDoneDelegate;
+        /// <summary>
+        /// Advise cookie for this sink; zero until the provider stores the value Advise returned.
+        /// </summary>
+        public int m_dwCookie;
+        /// <summary>
+        /// Called by the control with the time-left value while a job runs.
+        /// </summary>
+        public void TimeLeft(double a) {
+            if (m_TimeLeftDelegate != null) {
+                m_TimeLeftDelegate.Invoke(a);
+                return;
+            }
+        }
+        /// <summary>
+        /// Called by the control with the percent-done value while a job runs.
+        /// </summary>
+        public void PercentDone(double a) {
+            if (m_PercentDoneDelegate != null) {
+                m_PercentDoneDelegate.Invoke(a);
+                return;
+            }
+        }
+        internal _DDGCDRipStandardEvents_SinkHelper() {
+            m_dwCookie = 0;
+            m_TimeLeftDelegate = null;
+            m_PercentDoneDelegate = null;
+        }
+    }
+    internal sealed partial class _DDGCDRipStandardEvents_EventProvider : _DDGCDRipStandardEvents_Event, System.IDisposable {
+        System.Runtime.InteropServices.UCOMIConnectionPointContainer m_ConnectionPointContainer;
+        System.Collections.ArrayList m_aEventSinkHelpers;
+        System.Runtime.InteropServices.UCOMIConnectionPoint m_ConnectionPoint;
+        /// <summary>
+        /// Looks up the event interface's connection point on the control and starts an empty sink
+        /// list; it runs under the caller's lock.
+        /// </summary>
+        void Init() {
+            System.Runtime.InteropServices.UCOMIConnectionPoint a = null;
+            System.Guid b;
+            byte[] c = new byte[16];
+            c[0] = 197;
+            c[1] = 27;
+            c[2] = 101;
+            c[3] = 32;
+            c[4] = 238;
+            c[5] = 86;
+            c[6] = 213;
+            c[7] = 17;
+            c[8] = 168;
+            c[9] = 68;
+            c[10] = 68;
+            c[11] = 69;
+            c[12] = 83;
+            c[13] = 84;
+            c[14] = 0;
+            c[15] = 0;
+            // The Guid constructor reads the first three fields of the 16 bytes in little-endian
+            // order and the last eight as they stand.
+            b = new System.Guid(c);
+            // If the control has no matching connection point this call fails and Init leaves
+            // m_ConnectionPoint null.
+            m_ConnectionPointContainer.FindConnectionPoint(ref b, out a);
+            m_ConnectionPoint = (System.Runtime.InteropServices.UCOMIConnectionPoint)((object)a);
+            // The list is made only here, so a fresh list pairs with each new connection point.
+            m_aEventSinkHelpers = new System.Collections.ArrayList();
+        }
+        /// <summary>
+        /// Each subscription gets its own sink and its own Advise cookie, so the control calls
+        /// every subscribed handler through a separate connection.
+        /// </summary>
+        public void add_TimeLeft(_DDGCDRipStandardEvents_TimeLeftEventHandler a) {
+            // The provider locks itself, so adds and removes of both events are serialized against
+            // each other and against the lazy Init.
+            System.Threading.Monitor.Enter(this);
+            try {
+                // The connection point is found lazily on the first subscription, and again after
+                // the last one is removed.
+                if (m_ConnectionPoint == null) {
+                    Init();
+                }
+                // A sink built here only carries a TimeLeft delegate, so PercentDone calls the
+                // control sends to it are ignored.
+                _DDGCDRipStandardEvents_SinkHelper b = new _DDGCDRipStandardEvents_SinkHelper();
+                int c = 0;
+                // Advise must succeed before the sink is stored; if it throws, nothing is added to
+                // the list and no cookie is kept.
+                m_ConnectionPoint.Advise((object)b, out c);
+                // The cookie is what Unadvise needs later, so it is stored on the sink that the
+                // remove method finds by delegate.
+                b.m_dwCookie = c;
+                // The delegate is set after Advise, so an event raised in between reaches a sink
+                // whose delegate is still null and is dropped.
+                b.m_TimeLeftDelegate = a;
+                m_aEventSinkHelpers.Add((object)b);
+            } finally {
+                System.Threading.Monitor.Exit(this);
+            }
+        }
+        public void remove_TimeLeft(_DDGCDRipStandardEvents_TimeLeftEventHandler a) {
+            System.Threading.Monitor.Enter(this);
+            try {
+                // If every handler has been removed, Init has not run again and the list is null
+                // here, so this Count read needs a prior add or a still-live list.
+                int b = m_aEventSinkHelpers.Count;
+                int c = 0;
+                if (0 < b) {
+                    {
+                        do {
+                            _DDGCDRipStandardEvents_SinkHelper d = (_DDGCDRipStandardEvents_SinkHelper)m_aEventSinkHelpers[c];
+                            // Delegate equality matches by target and method, so removing a
+                            // handler detaches the first sink that wraps an equal delegate; if the
+                            // same handler was added twice, one removal detaches only one of its
+                            // sinks.
+                            if (d.m_TimeLeftDelegate != null && ((((System.Delegate)(d.m_TimeLeftDelegate)).Equals(a)) ? 1 : 0) != 0) {
+                                // The sink is dropped from the list before Unadvise, so if
+                                // Unadvise throws, the list no longer holds its cookie and it
+                                // cannot be retried through this method.
+                                m_aEventSinkHelpers.RemoveAt(c);
+                                m_ConnectionPoint.Unadvise(d.m_dwCookie);
+                                // b is the count taken before RemoveAt, so when it was above one
+                                // other sinks remain and the connection point stays live.
+                                if (1 < b) {
+                                    break;
+                                }
+                                // The last sink is gone, so the connection point and the list are
+                                // cleared; the next add goes through Init again and asks the
+                                // container for the point anew.
+                                m_ConnectionPoint = null;
+                                m_aEventSinkHelpers = null;
+                                break;
+                            }
+                            // Only the index advances after a miss; a match always breaks out, so
+                            // RemoveAt never shifts items under a loop that keeps running.
+                            c = checked(c + 1);
+                        } while (c < b);
+                    }
+                }
+            } finally {
+                System.Threading.Monitor.Exit(this);
+            }
+        }
+        /// <summary>
+        /// Mirrors add_TimeLeft: one sink and one cookie per PercentDone handler, under the same
+        /// lock and the same lazy Init.
+        /// </summary>
+        public void add_PercentDone(_DDGCDRipStandardEvents_PercentDoneEventHandler a) {
+            System.Threading.Monitor.Enter(this);
+            try {
+                if (m_ConnectionPoint == null) {
+                    Init();
+                }
+                // A sink built here only carries a PercentDone delegate, so TimeLeft calls the
+                // control sends to it are ignored.
+                _DDGCDRipStandardEvents_SinkHelper b = new _DDGCDRipStandardEvents_SinkHelper();
+                int c = 0;
+                m_ConnectionPoint.Advise((object)b, out c);
+                b.m_dwCookie = c;
+                b.m_PercentDoneDelegate = a;
+                m_aEventSinkHelpers.Add((object)b);
+            } finally {
+                System.Threading.Monitor.Exit(this);
+            }
+        }
+        public void remove_PercentDone(_DDGCDRipStandardEvents_PercentDoneEventHandler a) {
+            System.Threading.Monitor.Enter(this);
+            try {
+                // After the last handler is removed the list is null until the next add runs Init,
+                // so this read assumes a handler was added since.
+                int b = m_aEventSinkHelpers.Count;
+                int c = 0;
+                if (0 < b) {
+                    {
+                        do {
+                            _DDGCDRipStandardEvents_SinkHelper d = (_DDGCDRipStandardEvents_SinkHelper)m_aEventSinkHelpers[c];
+                            // Same matching rule as remove_TimeLeft: the first sink whose
+                            // PercentDone delegate equals the argument is detached, and at most
+                            // one per call.
+                            if (d.m_PercentDoneDelegate != null && ((((System.Delegate)(d.m_PercentDoneDelegate)).Equals(a)) ? 1 : 0) != 0) {
+                                m_aEventSinkHelpers.RemoveAt(c);
+                                m_ConnectionPoint.Unadvise(d.m_dwCookie);
+                                // b is the count before removal; only when it was one does the
+                                // provider drop the connection point and list so a later add
+                                // starts over with Init.
+                                if (1 < b) {
+                                    break;
+                                }
+                                m_ConnectionPoint = null;
+                                m_aEventSinkHelpers = null;
+                                break;
+                            }
+                            c = checked(c + 1);
+                        } while (c < b);
+                    }
+                }
+            } finally {
+                System.Threading.Monitor.Exit(this);
+            }
+        }
+        /// <summary>
+        /// The argument has to implement the connection point container interface, or the cast
+        /// throws at construction.
+        /// </summary>
+        public _DDGCDRipStandardEvents_EventProvider(object a) {
+            m_ConnectionPointContainer = (System.Runtime.InteropServices.UCOMIConnectionPointContainer)a;
+        }
+        /// <summary>
+        /// Dispose runs the finalizer through reflection, then suppresses it so the cleanup does
+        /// not run a second time from the GC.
+        /// </summary>
+        public void Dispose() {
+            GetType().GetMethod("Finalize", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic).Invoke(this, null);
+            System.GC.SuppressFinalize(this);
+        }
+    }
+    [System.Runtime.InteropServices.Guid("20651BC6-56EE-11D5-A844-444553540000")]
+    [System.Runtime.InteropServices.ComImport()]
+    [System.Runtime.InteropServices.TypeLibType(System.Runtime.InteropServices.TypeLibTypeFlags.FCanCreate | System.Runtime.InteropServices.TypeLibTypeFlags.FLicensed | System.Runtime.InteropServices.TypeLibTypeFlags.FControl)]
+    [System.Runtime.InteropServices.ComSourceInterfaces("DGCDRIPSTANDARDLib._DDGCDRipStandardEvents\0\0")]
+    [System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)]
+    public class DGCDRipStandardClass : _DDGCDRipStandard, DGCDRipStandard, _DDGCDRipStandardEvents_Event {
+        [System.Runtime.InteropServices.DispId(7)]
+        [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall | System.Runtime.CompilerServices.MethodImplOptions.PreserveSig)]
+        public virtual extern int GetDriveCount();
+
+        [System.Runtime.InteropServices.DispId(8)]
+        [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall | System.Runtime.CompilerServices.MethodImplOptions.PreserveSig)]
+        public virtual extern void OpenTray(int DeviceID);
+
+        [System.Runtime.InteropServices.DispId(9)]
+        [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall | System.Runtime.CompilerServices.MethodImplOptions.PreserveSig)]
+        public virtual extern void CloseTray(int DeviceID);
+
+        [System.Runtime.InteropServices.DispId(10)]
+        [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall | System.Runtime.CompilerServices.MethodImplOptions.PreserveSig)]
+        public virtual extern int GetDriveID(int DeviceIndex);
+
+        [System.Runtime.InteropServices.DispId(11)]
+        [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall | System.Runtime.CompilerServices.MethodImplOptions.PreserveSig)]
+        public virtual extern int GetVendorID(int DeviceID);
+
+        [System.Runtime.InteropServices.DispId(12)]
+        [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall | System.Runtime.CompilerServices.MethodImplOptions.PreserveSig)]
+        public virtual extern int GetProductID(int DeviceID);
+
+        [System.Runtime.InteropServices.DispId(13)]
+        [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall | System.Runtime.CompilerServices.MethodImplOptions.PreserveSig)]
+        public virtual extern int GetFirmwareRev(int DeviceID);
+
+        [System.Runtime.InteropServices.DispId(14)]
+        [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall | System.Runtime.CompilerServices.MethodImplOptions.PreserveSig)]
+        public virtual extern int GetDeviceType(int DeviceID);
+
+        [System.Runtime.InteropServices.DispId(15)]
+        [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall | System.Runtime.CompilerServices.MethodImplOptions.PreserveSig)]
+        public virtual extern int DeviceReady(int DeviceID);
+
+        [System.Runtime.InteropServices.DispId(16)]
+        [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall | System.Runtime.CompilerServices.MethodImplOptions.PreserveSig)]
+        public virtual extern int RipWave(int DeviceID,
+            [System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string outfilname, int track, int cbAddress);
+
+        [System.Runtime.InteropServices.DispId(17)]
+        [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall | System.Runtime.CompilerServices.MethodImplOptions.PreserveSig)]
+        public virtual extern int Status(int track, int Sector, int Sectors);
+
+        [System.Runtime.InteropServices.DispId(18)]
+        [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall | System.Runtime.CompilerServices.MethodImplOptions.PreserveSig)]
+        public virtual extern void AbortJob();
+
+        [System.Runtime.InteropServices.DispId(19)]
+        [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall | System.Runtime.CompilerServices.MethodImplOptions.PreserveSig)]
+        public virtual extern int CDInfo(int DeviceID);
+
+        /// <summary>
+        /// This dispatch id is the standard one for a control's About box.
+        /// </summary>
+        [System.Runtime.InteropServices.DispId(-552)]
+        [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall | System.Runtime.CompilerServices.MethodImplOptions.PreserveSig)]
+        public virtual extern void AboutBox();
+    }
+    [System.Runtime.InteropServices.Guid("20651BC4-56EE-11D5-A844-444553540000")]
+    [System.Runtime.InteropServices.InterfaceType(System.Runtime.InteropServices.ComInterfaceType.InterfaceIsIDispatch)]
+    [System.Runtime.InteropServices.TypeLibType(System.Runtime.InteropServices.TypeLibTypeFlags.FHidden | System.Runtime.InteropServices.TypeLibTypeFlags.FDispatchable)]
+    [System.Runtime.InteropServices.ComImport()]
+    public interface _DDGCDRipStandard {
+        [System.Runtime.InteropServices.DispId(7)]
+        [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall | System.Runtime.CompilerServices.MethodImplOptions.PreserveSig)]
+        int GetDriveCount();
+
+        [System.Runtime.InteropServices.DispId(8)]
+        [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall | System.Runtime.CompilerServices.MethodImplOptions.PreserveSig)]
+        void OpenTray(int DeviceID);
+
+        [System.Runtime.InteropServices.DispId(9)]
+        [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall | System.Runtime.CompilerServices.MethodImplOptions.PreserveSig)]
+        void CloseTray(int DeviceID);
+
+        [System.Runtime.InteropServices.DispId(10)]
+        [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall | System.Runtime.CompilerServices.MethodImplOptions.PreserveSig)]
+        int GetDriveID(int DeviceIndex);
+
+        [System.Runtime.InteropServices.DispId(11)]
+        [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall | System.Runtime.CompilerServices.MethodImplOptions.PreserveSig)]
+        int GetVendorID(int DeviceID);
+
+        [System.Runtime.InteropServices.DispId(12)]
+        [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall | System.Runtime.CompilerServices.MethodImplOptions.PreserveSig)]
+        int GetProductID(int DeviceID);
+
+        [System.Runtime.InteropServices.DispId(13)]
+        [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall | System.Runtime.CompilerServices.MethodImplOptions.PreserveSig)]
+        int GetFirmwareRev(int DeviceID);
+
+        [System.Runtime.InteropServices.DispId(14)]
+        [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall | System.Runtime.CompilerServices.MethodImplOptions.PreserveSig)]
+        int GetDeviceType(int DeviceID);
+
+        [System.Runtime.InteropServices.DispId(15)]
+        [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall | System.Runtime.CompilerServices.MethodImplOptions.PreserveSig)]
+        int DeviceReady(int DeviceID);
+
+        [System.Runtime.InteropServices.DispId(16)]
+        [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall | System.Runtime.CompilerServices.MethodImplOptions.PreserveSig)]
+        int RipWave(int DeviceID,
+            [System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string outfilname, int track, int cbAddress);
+
+        [System.Runtime.InteropServices.DispId(17)]
+        [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall | System.Runtime.CompilerServices.MethodImplOptions.PreserveSig)]
+        int Status(int track, int Sector, int Sectors);
+
+        [System.Runtime.InteropServices.DispId(18)]
+        [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall | System.Runtime.CompilerServices.MethodImplOptions.PreserveSig)]
+        void AbortJob();
+
+        [System.Runtime.InteropServices.DispId(19)]
+        [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall | System.Runtime.CompilerServices.MethodImplOptions.PreserveSig)]
+        int CDInfo(int DeviceID);
+
+        [System.Runtime.InteropServices.DispId(-552)]
+        [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall | System.Runtime.CompilerServices.MethodImplOptions.PreserveSig)]
+        void AboutBox();
+    }
+    [System.Runtime.InteropServices.Guid("20651BC5-56EE-11D5-A844-444553540000")]
+    [System.Runtime.InteropServices.InterfaceType(System.Runtime.InteropServices.ComInterfaceType.InterfaceIsIDispatch)]
+    [System.Runtime.InteropServices.ComImport()]
+    [System.Runtime.InteropServices.TypeLibType(System.Runtime.InteropServices.TypeLibTypeFlags.FDispatchable)]
+    public interface _DDGCDRipStandardEvents {
+        /// <summary>
+        /// Dispatch ids here must match what the control raises: 1 for PercentDone, 2 for TimeLeft.
+        /// </summary>
+        [System.Runtime.InteropServices.DispId(1)]
+        [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall | System.Runtime.CompilerServices.MethodImplOptions.PreserveSig)]
+        void PercentDone(double nPercent);
+
+        [System.Runtime.InteropServices.DispId(2)]
+        [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall | System.Runtime.CompilerServices.MethodImplOptions.PreserveSig)]
+        void TimeLeft(double nTime);
+    }
+    /// <summary>
+    /// These delegate types serve only the managed event side and are hidden from COM.
+    /// </summary>
+    [System.Runtime.InteropServices.ComVisible(false)]
+    public delegate void _DDGCDRipStandardEvents_PercentDoneEventHandler(double nPercent);
+    [System.Runtime.InteropServices.ComVisible(false)]
+    public delegate void _DDGCDRipStandardEvents_TimeLeftEventHandler(double nTime);
+}

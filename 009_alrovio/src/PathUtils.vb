@@ -1,0 +1,43 @@
+Module PathUtils
+    Public Aborted As String
+    Public DestinationPath As String
+    Public ProfileName As String
+    Public OutputFormat As String
+    Public AppSettings As String
+    ''' <summary>
+    ''' Returns Nothing on cancel; trailing backslashes are trimmed, so "C:\" gives "C:".
+    ''' </summary>
+    Public Function SelectOutputDirectory()
+        Dim dialog As New dirbrowser
+        dialog.Description = "Select directory to save to"
+        If dialog.ShowDialog = Windows.Forms.DialogResult.OK Then
+            Dim selectedPath As String = dialog.ReturnPath
+            SelectOutputDirectory = selectedPath.TrimEnd("\"c)
+        End If
+    End Function
+    ''' <summary>
+    ''' Zero-based index into a "|" list: "D|E" with 1 gives "E:\".
+    ''' </summary>
+    Public Function GetPartRoot(ByVal drives As String, ByVal d As Integer)
+        Dim path As String() = Split(drives, "|")
+        GetPartRoot = path(d) & ":\"
+    End Function
+    Public Function GetDrivePrefix(ByVal path As String)
+        Dim d As String() = Split(path, ":")
+        ' Keeps text before the second colon; a path without a colon throws.
+        GetDrivePrefix = d(0) & ":" & d(1)
+    End Function
+    Public Function TrimTitleSuffix(ByVal dirname As String)
+        Dim d As String() = Split(dirname, "  (")
+        TrimTitleSuffix = d(0)
+    End Function
+    Public Function GetFileBaseName(ByVal dirname As String)
+        Dim d As String() = Split(dirname, "\")
+        Dim l As Integer = d.Length - 1
+        dirname = d(l)
+        ' Cuts at the first dot: "C:\a\t.01.wav" gives "t".
+        d = Split(dirname, ".")
+        GetFileBaseName = d(0)
+    End Function
+
+End Module

@@ -1,0 +1,164 @@
+Option Strict Off
+Option Explicit On
+
+Imports System.IO
+Imports System.Math
+Imports System.Net
+
+''' <summary>
+''' Wraps the design-time FolderBrowser. ReturnPath is empty unless the last ShowDialog returned OK.
+''' </summary>
+Public Class dirbrowser
+
+    Inherits System.Windows.Forms.Design.FolderNameEditor
+
+    Private browsertext As String = "Choose a Directory..."
+
+    Private returnedpath As String = ""
+
+    Private browser As New System.Windows.Forms.Design.FolderNameEditor.FolderBrowser
+
+    ''' <summary>
+    ''' Untyped under Option Strict Off; the value is converted to String when stored. It must be
+    ''' set before ShowDialog to take effect.
+    ''' </summary>
+    Public WriteOnly Property Description()
+
+        Set(ByVal value)
+
+            browsertext = value
+
+        End Set
+
+    End Property
+
+    Public ReadOnly Property ReturnPath() As String
+
+        Get
+
+            Return returnedpath
+
+        End Get
+
+    End Property
+
+    Public Function ShowDialog() As DialogResult
+
+
+        browser.Description = browsertext
+
+
+
+        browser.StartLocation = System.Windows.Forms.Design.FolderNameEditor.FolderBrowserFolder.MyComputer
+
+
+
+        Dim result As DialogResult = browser.ShowDialog()
+
+
+
+        If result = DialogResult.OK Then
+
+            returnedpath = browser.DirectoryPath
+
+        Else
+
+            returnedpath = ""
+
+        End If
+
+        Return result
+
+    End Function
+
+End Class
+''' <summary>
+''' Downloads a version file to ver.tmp beside the executable. It then reads two "name = value"
+''' lines: the first holds the newest version, the second the download address.
+''' </summary>
+Friend Class UpdateChecker
+
+    Public Shared Sub DownloadVersionFile(ByVal urlpath As String)
+        Dim s As Stream
+        Dim streamlength As Integer
+        Dim byteread As Integer
+        Dim contents() As Byte
+        Try
+            Dim request As HttpWebRequest = WebRequest.Create(urlpath)
+            Dim response As HttpWebResponse = request.GetResponse
+            s = response.GetResponseStream
+            ' ReDim takes an upper bound, so the buffer holds 100001 bytes. Any response beyond
+            ' that is dropped.
+            ReDim contents(100000)
+            streamlength = contents.Length
+            byteread = 0
+            Do While streamlength > 0
+                ' Read may return fewer bytes than asked, so the loop runs until the buffer is
+                ' full or Read returns 0 at end of stream.
+                Dim readbytes As Integer = s.Read(contents, byteread, streamlength)
+                If readbytes = 0 Then
+                    Exit Do
+                End If
+                byteread += readbytes
+                streamlength -= readbytes
+            Loop
+            Dim fn As String = Application.StartupPath & "\ver.tmp"
+            Dim fs As New FileStream(fn, FileMode.OpenOrCreate, FileAccess.Write)
+            fs.Write(contents, 0, byteread)
+            s.Close()
+            fs.Close()
+        Catch ex As Exception
+            ' Any failure, including an HTTP error status thrown by GetResponse, ends here. No
+            ' file is written, so CheckForUpdate compares nothing.
+            MsgBox("Could Not Retrieve Update File", MsgBoxStyle.Exclamation, "Error")
+
+        End Try
+    End Sub
+
+    Public Shared Sub CheckForUpdate(ByVal ver As String, ByVal url As String)
+        Dim cur, latest As String
+        Dim sr As StreamReader
+        Dim f As String = Application.StartupPath & "\ver.tmp"
+
+        DownloadVersionFile(url)
+
+        If File.Exists((f)) = True Then
+
+            sr = New StreamReader(f)
+            cur = sr.ReadLine()
+            latest = sr.ReadLine()
+            sr.Close()
+
+            Dim data() As String
+            ' The separator includes the spaces. A line without " = " yields one element, and
+            ' data(1) then throws.
+            data = Split(cur, " = ")
+
+            If data(1) > ver Then
+
+
+                If MessageBox.Show("Update Available. Go to website?", "Update", MessageBoxButtons.YesNo, MessageBoxIcon.Information) = DialogResult.Yes Then
+                    data = Split(latest, " = ")
+                    Dim updateuri As Uri = Nothing
+                    ' Only an absolute http or https address is opened. Anything else is ignored
+                    ' without a message.
+                    If Uri.TryCreate(data(1), UriKind.Absolute, updateuri) AndAlso (updateuri.Scheme = Uri.UriSchemeHttp OrElse updateuri.Scheme = Uri.UriSchemeHttps) Then
+                        Process.Start(updateuri.AbsoluteUri)
+                    End If
+
+
+                End If
+
+            Else
+                MsgBox("No Update Available", MsgBoxStyle.Information, "Update")
+            End If
+
+            ' Removed after every check so that a later failed download cannot reuse stale
+            ' contents.
+            File.Delete(f)
+
+        End If
+
+    End Sub
+
+End Class
