@@ -54,6 +54,16 @@ namespace MAENCLib
         void PercentDone(double nPercent);
     }
 
+    [ComImport, Guid("0D3F8C44-853F-11D5-A844-0080AE000001"), CoClass(typeof(MAEncClass))]
+    public interface MAEnc : _DMAEnc, _DMAEncEvents_Event
+    {
+    }
+
+    [ComVisible(false), ComEventInterface(typeof(_DMAEncEvents), typeof(_DMAEncEvents_EventProvider))]
+    public interface _DMAEncEvents_Event
+    {
+    }
+
     [ComVisible(false)]
     public delegate void _DMAEncEvents_PercentDoneEventHandler(double nPercent);
 
@@ -245,6 +255,30 @@ namespace MAENCLib
         {
             this.Cleanup();
             GC.SuppressFinalize(this);
+        }
+
+        /// <summary>
+        /// Unadvises the sinks still listed and drops the connection point.
+        /// </summary>
+        private void Cleanup()
+        {
+            Monitor.Enter(this);
+            try
+            {
+                if (this.m_aEventSinkHelpers != null)
+                {
+                    foreach (_DMAEncEvents_SinkHelper helper in this.m_aEventSinkHelpers)
+                    {
+                        this.m_ConnectionPoint.Unadvise(helper.m_dwCookie);
+                    }
+                    this.m_aEventSinkHelpers = null;
+                }
+                this.m_ConnectionPoint = null;
+            }
+            finally
+            {
+                Monitor.Exit(this);
+            }
         }
 
         /// <summary>

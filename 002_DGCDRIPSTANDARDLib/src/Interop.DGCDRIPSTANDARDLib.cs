@@ -223,6 +223,19 @@ namespace DGCDRIPSTANDARDLib {
     [System.Runtime.InteropServices.ComSourceInterfaces("DGCDRIPSTANDARDLib._DDGCDRipStandardEvents\0\0")]
     [System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)]
     public class DGCDRipStandardClass : _DDGCDRipStandard, DGCDRipStandard, _DDGCDRipStandardEvents_Event {
+        [System.Runtime.InteropServices.DispId(1)]
+        public virtual extern string strBuf {
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+            [return: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)]
+            get;
+        }
+
+        [System.Runtime.InteropServices.DispId(2)]
+        public virtual extern int TotalTracks {
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+            get;
+        }
+
         [System.Runtime.InteropServices.DispId(7)]
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall | System.Runtime.CompilerServices.MethodImplOptions.PreserveSig)]
         public virtual extern int GetDriveCount();
@@ -288,6 +301,17 @@ namespace DGCDRIPSTANDARDLib {
     [System.Runtime.InteropServices.TypeLibType(System.Runtime.InteropServices.TypeLibTypeFlags.FHidden | System.Runtime.InteropServices.TypeLibTypeFlags.FDispatchable)]
     [System.Runtime.InteropServices.ComImport()]
     public interface _DDGCDRipStandard {
+        [System.Runtime.InteropServices.DispId(1)]
+        string strBuf {
+            [return: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)]
+            get;
+        }
+
+        [System.Runtime.InteropServices.DispId(2)]
+        int TotalTracks {
+            get;
+        }
+
         [System.Runtime.InteropServices.DispId(7)]
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall | System.Runtime.CompilerServices.MethodImplOptions.PreserveSig)]
         int GetDriveCount();
@@ -360,6 +384,15 @@ namespace DGCDRIPSTANDARDLib {
         [System.Runtime.InteropServices.DispId(2)]
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall | System.Runtime.CompilerServices.MethodImplOptions.PreserveSig)]
         void TimeLeft(double nTime);
+    }
+    [System.Runtime.InteropServices.Guid("20651BC4-56EE-11D5-A844-444553540000")]
+    [System.Runtime.InteropServices.ComImport()]
+    [System.Runtime.InteropServices.CoClass(typeof(DGCDRipStandardClass))]
+    public interface DGCDRipStandard : _DDGCDRipStandard, _DDGCDRipStandardEvents_Event {
+    }
+    [System.Runtime.InteropServices.ComVisible(false)]
+    [System.Runtime.InteropServices.ComEventInterface(typeof(_DDGCDRipStandardEvents), typeof(_DDGCDRipStandardEvents_EventProvider))]
+    public interface _DDGCDRipStandardEvents_Event {
     }
     /// <summary>
     /// These delegate types serve only the managed event side and are hidden from COM.

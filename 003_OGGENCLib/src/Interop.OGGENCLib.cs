@@ -244,6 +244,93 @@ namespace OGGENCLib
     public class OggEncClass : _DOggEnc, OggEnc, _DOggEncEvents_Event
     {
         //---------------------------------------------------------
+        // interface _DOggEnc Properties
+        //---------------------------------------------------------
+         [DispId(1)]
+         public virtual extern System.String openfilename
+         {
+             [MethodImplAttribute(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
+             [return: MarshalAs(UnmanagedType.BStr)]
+             get;
+             [MethodImplAttribute(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
+             [param: MarshalAs(UnmanagedType.BStr)]
+             set;
+         }
+
+         [DispId(2)]
+         public virtual extern System.String savefilename
+         {
+             [MethodImplAttribute(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
+             [return: MarshalAs(UnmanagedType.BStr)]
+             get;
+             [MethodImplAttribute(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
+             [param: MarshalAs(UnmanagedType.BStr)]
+             set;
+         }
+
+         [DispId(3)]
+         public virtual extern System.String Album
+         {
+             [MethodImplAttribute(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
+             [return: MarshalAs(UnmanagedType.BStr)]
+             get;
+             [MethodImplAttribute(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
+             [param: MarshalAs(UnmanagedType.BStr)]
+             set;
+         }
+
+         [DispId(4)]
+         public virtual extern System.String Artist
+         {
+             [MethodImplAttribute(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
+             [return: MarshalAs(UnmanagedType.BStr)]
+             get;
+             [MethodImplAttribute(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
+             [param: MarshalAs(UnmanagedType.BStr)]
+             set;
+         }
+
+         [DispId(5)]
+         public virtual extern System.String Title
+         {
+             [MethodImplAttribute(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
+             [return: MarshalAs(UnmanagedType.BStr)]
+             get;
+             [MethodImplAttribute(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
+             [param: MarshalAs(UnmanagedType.BStr)]
+             set;
+         }
+
+         [DispId(6)]
+         public virtual extern System.String Comment
+         {
+             [MethodImplAttribute(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
+             [return: MarshalAs(UnmanagedType.BStr)]
+             get;
+             [MethodImplAttribute(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
+             [param: MarshalAs(UnmanagedType.BStr)]
+             set;
+         }
+
+         [DispId(7)]
+         public virtual extern System.Int32 tracknumber
+         {
+             [MethodImplAttribute(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
+             get;
+             [MethodImplAttribute(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
+             set;
+         }
+
+         [DispId(8)]
+         public virtual extern System.Int32 bitrate
+         {
+             [MethodImplAttribute(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
+             get;
+             [MethodImplAttribute(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
+             set;
+         }
+
+        //---------------------------------------------------------
         // interface _DOggEnc Methods
         //---------------------------------------------------------
          [DispId(9)]
@@ -266,6 +353,77 @@ namespace OGGENCLib
     [ComImport, Guid("D0FC68C4-6F4F-11D5-A845-444553540000"), InterfaceType(ComInterfaceType.InterfaceIsIDispatch), TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FDispatchable)]
     public interface _DOggEnc
     {
+        //---------------------------------------------------------
+        // interface _DOggEnc Properties
+        //---------------------------------------------------------
+         [DispId(1)]
+         System.String openfilename
+         {
+             [return: MarshalAs(UnmanagedType.BStr)]
+             get;
+             [param: MarshalAs(UnmanagedType.BStr)]
+             set;
+         }
+
+         [DispId(2)]
+         System.String savefilename
+         {
+             [return: MarshalAs(UnmanagedType.BStr)]
+             get;
+             [param: MarshalAs(UnmanagedType.BStr)]
+             set;
+         }
+
+         [DispId(3)]
+         System.String Album
+         {
+             [return: MarshalAs(UnmanagedType.BStr)]
+             get;
+             [param: MarshalAs(UnmanagedType.BStr)]
+             set;
+         }
+
+         [DispId(4)]
+         System.String Artist
+         {
+             [return: MarshalAs(UnmanagedType.BStr)]
+             get;
+             [param: MarshalAs(UnmanagedType.BStr)]
+             set;
+         }
+
+         [DispId(5)]
+         System.String Title
+         {
+             [return: MarshalAs(UnmanagedType.BStr)]
+             get;
+             [param: MarshalAs(UnmanagedType.BStr)]
+             set;
+         }
+
+         [DispId(6)]
+         System.String Comment
+         {
+             [return: MarshalAs(UnmanagedType.BStr)]
+             get;
+             [param: MarshalAs(UnmanagedType.BStr)]
+             set;
+         }
+
+         [DispId(7)]
+         System.Int32 tracknumber
+         {
+             get;
+             set;
+         }
+
+         [DispId(8)]
+         System.Int32 bitrate
+         {
+             get;
+             set;
+         }
+
         //---------------------------------------------------------
         // interface _DOggEnc Methods
         //---------------------------------------------------------
@@ -303,6 +461,16 @@ namespace OGGENCLib
          [MethodImplAttribute(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
         void TimeLeft(
             [In] System.Double nTime);
+    }
+
+    [ComImport, Guid("D0FC68C4-6F4F-11D5-A845-444553540000"), CoClass(typeof(OggEncClass))]
+    public interface OggEnc : _DOggEnc, _DOggEncEvents_Event
+    {
+    }
+
+    [ComVisible(false), ComEventInterface(typeof(_DOggEncEvents), typeof(_DOggEncEvents_EventProvider))]
+    public interface _DOggEncEvents_Event
+    {
     }
 
     [ComVisible(false)]

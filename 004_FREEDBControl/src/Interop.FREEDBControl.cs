@@ -157,6 +157,14 @@ namespace FREEDBControl {
 		}
 	}
 
+	[ComImport, Guid("80306255-b21b-4bb7-8a24-c97f8515f15b"), CoClass(typeof(uFREEDBClass))]
+	public interface uFREEDB : _uFREEDB, __uFREEDB_Event {
+	}
+
+	[ComVisible(false), ComEventInterface(typeof(__uFREEDB), typeof(__uFREEDB_EventProvider))]
+	public interface __uFREEDB_Event {
+	}
+
 	[ComVisible(false)]
 	public delegate void __uFREEDB_ProtocolErrorEventHandler([In] int Number, [In, MarshalAs(UnmanagedType.BStr)] string Message);
 
@@ -231,7 +239,7 @@ namespace FREEDBControl {
 		}
 
 		public void Dispose() {
-			Finalize();
+			typeof(object).GetMethod("Finalize", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic).Invoke(this, null);
 			GC.SuppressFinalize(this);
 		}
 	}

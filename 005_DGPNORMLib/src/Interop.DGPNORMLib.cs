@@ -173,7 +173,7 @@ namespace DGPNORMLib
         
         public void Dispose()
         {
-            this.Finalize();
+            typeof(object).GetMethod("Finalize", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic).Invoke(this, null);
             System.GC.SuppressFinalize(this);
         }
     }
@@ -228,6 +228,19 @@ namespace DGPNORMLib
         [System.Runtime.InteropServices.DispIdAttribute(1)]
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=System.Runtime.CompilerServices.MethodCodeType.Runtime)]
         void PercentDone(double nPercent);
+    }
+    
+    [System.Runtime.InteropServices.ComImport()]
+    [System.Runtime.InteropServices.GuidAttribute("6701F564-8C33-11D5-A844-0080AE000001")]
+    [System.Runtime.InteropServices.CoClassAttribute(typeof(DGPNormClass))]
+    public interface DGPNorm : _DDGPNorm, _DDGPNormEvents_Event
+    {
+    }
+    
+    [System.Runtime.InteropServices.ComVisibleAttribute(false)]
+    [System.Runtime.InteropServices.ComEventInterfaceAttribute(typeof(_DDGPNormEvents), typeof(_DDGPNormEvents_EventProvider))]
+    public interface _DDGPNormEvents_Event
+    {
     }
     
     /// <summary>

@@ -3,11 +3,11 @@ namespace AxDGPNORMLib
     [System.Windows.Forms.AxHost.ClsidAttribute("{6701f566-8c33-11d5-a844-0080ae000001}")]
     [System.ComponentModel.DefaultEventAttribute("PercentDone")]
     [System.ComponentModel.DesignTimeVisibleAttribute(true)]
-    public class AxDGPNorm : System.Windows.Forms.AxHost
+    public class AxDGPNorm : ActiveXStandIn.AxHostStandIn
     {
         private DGPNORMLib._DDGPNorm ocx;
         private AxDGPNormEventMulticaster eventMulticaster;
-        private System.Windows.Forms.AxHost.ConnectionPointCookie cookie;
+        private ActiveXStandIn.AxHostStandIn.ConnectionPointCookie cookie;
         public AxDGPNorm() : 
                 base("6701f566-8c33-11d5-a844-0080ae000001")
         {
@@ -43,7 +43,7 @@ namespace AxDGPNORMLib
             try
             {
                 this.eventMulticaster = new AxDGPNormEventMulticaster(this);
-                this.cookie = new System.Windows.Forms.AxHost.ConnectionPointCookie(this.ocx, this.eventMulticaster, typeof(DGPNORMLib._DDGPNormEvents));
+                this.cookie = new ActiveXStandIn.AxHostStandIn.ConnectionPointCookie(this.ocx, this.eventMulticaster, typeof(DGPNORMLib._DDGPNormEvents));
             }
             catch (System.Exception)
             {

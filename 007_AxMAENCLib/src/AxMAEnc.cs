@@ -5,10 +5,10 @@ namespace AxMAENCLib {
 	[System.Windows.Forms.AxHost.ClsidAttribute("{0d3f8c46-853f-11d5-a844-0080ae000001}")]
 	[System.ComponentModel.DefaultEventAttribute("TimeLeft")]
 	[System.ComponentModel.DesignTimeVisibleAttribute(true)]
-	public class AxMAEnc : AxHost  {
+	public class AxMAEnc : ActiveXStandIn.AxHostStandIn  {
 		private MAENCLib._DMAEnc ocx;
 		private AxMAEncEventMulticaster eventMulticaster;
-		private AxHost.ConnectionPointCookie cookie;
+		private ActiveXStandIn.AxHostStandIn.ConnectionPointCookie cookie;
 		/// <summary>
 		/// The CLSID here must match the one in the ClsidAttribute above, written without braces,
 		/// or the designer and runtime would create different components.
@@ -37,7 +37,7 @@ namespace AxMAENCLib {
 				eventMulticaster = new AxMAEncEventMulticaster(this);
 				// Events reach PercentDone and TimeLeft only through this connection; if it fails,
 				// the failure shows only in debug builds and no events arrive.
-				cookie = new AxHost.ConnectionPointCookie(ocx, eventMulticaster, typeof(MAENCLib._DMAEncEvents));
+				cookie = new ActiveXStandIn.AxHostStandIn.ConnectionPointCookie(ocx, eventMulticaster, typeof(MAENCLib._DMAEncEvents));
 			}
 			catch (Exception ex) {
 				Debug.Fail("Unable to create sink - " + ex.ToString());

@@ -6,7 +6,7 @@ namespace AxOGGENCLib
     using System.Drawing.Design;
     using System.Windows.Forms;
     using System.Runtime.CompilerServices;
-    using AxHost = System.Windows.Forms.AxHost;
+    using AxHost = ActiveXStandIn.AxHostStandIn;
 
     /// <summary>
     /// PercentDone is the event the designer wires up when the control is double-clicked.

@@ -20,5 +20,80 @@ Partial Public Class frmabout
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents AboutPicture As System.Windows.Forms.PictureBox
+    <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+        Me.AboutPicture = New System.Windows.Forms.PictureBox()
+        Me.VersionLabel = New System.Windows.Forms.Label()
+        Me.Label2 = New System.Windows.Forms.Label()
+        Me.WebLink = New System.Windows.Forms.LinkLabel()
+        Me.EmailLink = New System.Windows.Forms.LinkLabel()
+        Me.Label1 = New System.Windows.Forms.Label()
+        Me.SuspendLayout()
+        '
+        'AboutPicture
+        '
+        Me.AboutPicture.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.AboutPicture.Location = New System.Drawing.Point(16, 16)
+        Me.AboutPicture.Name = "picabout"
+        Me.AboutPicture.Size = New System.Drawing.Size(64, 64)
+        Me.AboutPicture.TabIndex = 0
+        Me.AboutPicture.TabStop = False
+        '
+        'VersionLabel
+        '
+        Me.VersionLabel.Location = New System.Drawing.Point(96, 16)
+        Me.VersionLabel.Name = "lblversion"
+        Me.VersionLabel.Size = New System.Drawing.Size(216, 16)
+        Me.VersionLabel.TabIndex = 1
+        Me.VersionLabel.Text = "Audio Cobolt DEMO"
+        '
+        'Label2
+        '
+        Me.Label2.Location = New System.Drawing.Point(96, 40)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(216, 16)
+        Me.Label2.TabIndex = 2
+        Me.Label2.Text = "EVRITRA Software"
+        '
+        'WebLink
+        '
+        Me.WebLink.Location = New System.Drawing.Point(96, 64)
+        Me.WebLink.Name = "lblweblink"
+        Me.WebLink.Size = New System.Drawing.Size(216, 16)
+        Me.WebLink.TabIndex = 3
+        Me.WebLink.TabStop = True
+        Me.WebLink.Text = "www.almenia.example"
+        '
+        'EmailLink
+        '
+        Me.EmailLink.Location = New System.Drawing.Point(96, 88)
+        Me.EmailLink.Name = "lblemaillink"
+        Me.EmailLink.Size = New System.Drawing.Size(216, 16)
+        Me.EmailLink.TabIndex = 4
+        Me.EmailLink.TabStop = True
+        Me.EmailLink.Text = "software@almenia.example"
+        '
+        'Label1
+        '
+        Me.Label1.Location = New System.Drawing.Point(96, 112)
+        Me.Label1.Name = "lblfreedb"
+        Me.Label1.Size = New System.Drawing.Size(216, 16)
+        Me.Label1.TabIndex = 5
+        Me.Label1.Text = "CD track data: www.freedb.org"
+        '
+        'frmabout
+        '
+        Me.AutoScaleBaseSize = New System.Drawing.Size(6, 15)
+        Me.ClientSize = New System.Drawing.Size(328, 144)
+        Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.Label1, Me.EmailLink, Me.WebLink, Me.Label2, Me.VersionLabel, Me.AboutPicture})
+        Me.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedToolWindow
+        Me.Name = "frmabout"
+        Me.ShowInTaskbar = False
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
+        Me.Text = "About"
+        Me.ResumeLayout(False)
+
+    End Sub
+
 
 End Class
