@@ -145,6 +145,8 @@ Partial Public Class frmrip
         StrOutPath = PathUtils.SelectOutputDirectory()
         ' An empty path means no folder was chosen, so nothing is ripped.
         If StrOutPath = "" Then Exit Sub
+        ' An Abort ends only the rip it was pressed in.
+        PathUtils.Aborted = "false"
 
         'Rip checked tracks to wav files named after the track
         '===========================================

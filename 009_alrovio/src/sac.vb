@@ -6,7 +6,7 @@ Imports System.Math
 Imports System.Net
 
 ''' <summary>
-''' Wraps the design-time FolderBrowser. ReturnPath is empty unless the last ShowDialog returned OK.
+''' Wraps WinForms' FolderBrowserDialog. ReturnPath is empty unless the last ShowDialog returned OK.
 ''' </summary>
 Public Class dirbrowser
 
@@ -16,7 +16,7 @@ Public Class dirbrowser
 
     Private returnedpath As String = ""
 
-    Private browser As New System.Windows.Forms.Design.FolderNameEditor.FolderBrowser
+    Private browser As New System.Windows.Forms.FolderBrowserDialog
 
     ''' <summary>
     ''' Untyped under Option Strict Off; the value is converted to String when stored. It must be
@@ -49,7 +49,7 @@ Public Class dirbrowser
 
 
 
-        browser.StartLocation = System.Windows.Forms.Design.FolderNameEditor.FolderBrowserFolder.MyComputer
+        browser.RootFolder = Environment.SpecialFolder.MyComputer
 
 
 
@@ -59,7 +59,7 @@ Public Class dirbrowser
 
         If result = DialogResult.OK Then
 
-            returnedpath = browser.DirectoryPath
+            returnedpath = browser.SelectedPath
 
         Else
 
