@@ -32,7 +32,8 @@ Module PathUtils
         TrimTitleSuffix = d(0)
     End Function
     Public Function GetFileBaseName(ByVal dirname As String)
-        Dim d As String() = Split(dirname, "\")
+        ' The file dialogs give "/" paths under Mono, so both separators end a folder.
+        Dim d As String() = dirname.Split("\"c, "/"c)
         Dim l As Integer = d.Length - 1
         dirname = d(l)
         ' Cuts at the first dot: "C:\a\t.01.wav" gives "t".

@@ -52,7 +52,12 @@ Partial Public Class frmmonkenc
    End Sub
 
    Private Sub EncodeButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EncodeButton.Click
-
+      Dim folder As String = CStr(PathUtils.SelectOutputDirectory())
+      EncodeButton.Enabled = False
+      frmencstatus1.Owner = Me
+      frmencstatus1.Show()
+      ' The job ends in Encoder_PercentDone at 100.
+      Encoder.Compress(OpenFile.FileName, folder & "\" & CStr(PathUtils.GetFileBaseName(OpenFile.FileName)) & ".ape", intcompress)
    End Sub
 
    Private Sub Encoder_TimeLeft(ByVal sender As System.Object, ByVal e As AxMAENCLib._DMAEncEvents_TimeLeftEvent) Handles Encoder.TimeLeft
