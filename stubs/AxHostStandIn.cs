@@ -19,7 +19,6 @@ namespace ActiveXStandIn
             this.clsid = new Guid(clsid);
         }
 
-        [Browsable(false)]
         public new ContainerControl ContainingControl { get; set; }
 
         void ISupportInitialize.BeginInit()

@@ -58,9 +58,9 @@ namespace ActiveXStandIn
 
         /// <summary>
         /// Runs a tool and hands each line it prints on the given stream (lines end at a carriage
-        /// return or a line feed) to onLine; returns the tool's exit code.
+        /// return or a line feed) to onLine, until it ends.
         /// </summary>
-        protected static int RunTool(string file, string arguments, bool readErrors, Action<string> onLine)
+        protected static void RunTool(string file, string arguments, bool readErrors, Action<string> onLine)
         {
             var info = new ProcessStartInfo(file, arguments)
             {
@@ -86,7 +86,6 @@ namespace ActiveXStandIn
                     }
                 }
                 tool.WaitForExit();
-                return tool.ExitCode;
             }
         }
     }

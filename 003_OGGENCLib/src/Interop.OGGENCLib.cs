@@ -250,10 +250,8 @@ namespace OGGENCLib
          public virtual extern System.String openfilename
          {
              [MethodImplAttribute(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
-             [return: MarshalAs(UnmanagedType.BStr)]
              get;
              [MethodImplAttribute(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
-             [param: MarshalAs(UnmanagedType.BStr)]
              set;
          }
 
@@ -261,10 +259,8 @@ namespace OGGENCLib
          public virtual extern System.String savefilename
          {
              [MethodImplAttribute(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
-             [return: MarshalAs(UnmanagedType.BStr)]
              get;
              [MethodImplAttribute(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
-             [param: MarshalAs(UnmanagedType.BStr)]
              set;
          }
 
@@ -272,10 +268,8 @@ namespace OGGENCLib
          public virtual extern System.String Album
          {
              [MethodImplAttribute(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
-             [return: MarshalAs(UnmanagedType.BStr)]
              get;
              [MethodImplAttribute(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
-             [param: MarshalAs(UnmanagedType.BStr)]
              set;
          }
 
@@ -283,10 +277,8 @@ namespace OGGENCLib
          public virtual extern System.String Artist
          {
              [MethodImplAttribute(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
-             [return: MarshalAs(UnmanagedType.BStr)]
              get;
              [MethodImplAttribute(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
-             [param: MarshalAs(UnmanagedType.BStr)]
              set;
          }
 
@@ -294,10 +286,8 @@ namespace OGGENCLib
          public virtual extern System.String Title
          {
              [MethodImplAttribute(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
-             [return: MarshalAs(UnmanagedType.BStr)]
              get;
              [MethodImplAttribute(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
-             [param: MarshalAs(UnmanagedType.BStr)]
              set;
          }
 
@@ -305,10 +295,8 @@ namespace OGGENCLib
          public virtual extern System.String Comment
          {
              [MethodImplAttribute(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
-             [return: MarshalAs(UnmanagedType.BStr)]
              get;
              [MethodImplAttribute(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
-             [param: MarshalAs(UnmanagedType.BStr)]
              set;
          }
 
@@ -359,54 +347,42 @@ namespace OGGENCLib
          [DispId(1)]
          System.String openfilename
          {
-             [return: MarshalAs(UnmanagedType.BStr)]
              get;
-             [param: MarshalAs(UnmanagedType.BStr)]
              set;
          }
 
          [DispId(2)]
          System.String savefilename
          {
-             [return: MarshalAs(UnmanagedType.BStr)]
              get;
-             [param: MarshalAs(UnmanagedType.BStr)]
              set;
          }
 
          [DispId(3)]
          System.String Album
          {
-             [return: MarshalAs(UnmanagedType.BStr)]
              get;
-             [param: MarshalAs(UnmanagedType.BStr)]
              set;
          }
 
          [DispId(4)]
          System.String Artist
          {
-             [return: MarshalAs(UnmanagedType.BStr)]
              get;
-             [param: MarshalAs(UnmanagedType.BStr)]
              set;
          }
 
          [DispId(5)]
          System.String Title
          {
-             [return: MarshalAs(UnmanagedType.BStr)]
              get;
-             [param: MarshalAs(UnmanagedType.BStr)]
              set;
          }
 
          [DispId(6)]
          System.String Comment
          {
-             [return: MarshalAs(UnmanagedType.BStr)]
              get;
-             [param: MarshalAs(UnmanagedType.BStr)]
              set;
          }
 
