@@ -25,11 +25,11 @@ namespace ActiveXStandIn
         }
 
         /// <summary>
-        /// Track n's length in whole seconds: its data chunk's size over the byte rate of its fmt chunk.
+        /// A track's length in whole seconds: its data chunk's size over the byte rate of its fmt chunk.
         /// </summary>
-        internal static short Seconds(int track)
+        internal static short Seconds(string track)
         {
-            using (var reader = new BinaryReader(File.OpenRead(Tracks()[track - 1])))
+            using (var reader = new BinaryReader(File.OpenRead(track)))
             {
                 reader.BaseStream.Position = 12;
                 int byteRate = 0;
@@ -91,7 +91,7 @@ namespace ActiveXStandIn
         public int RipWave(int DeviceID, string outfilname, int track, int cbAddress)
         {
             string source = StandInDisc.Tracks()[track - 1];
-            int pause = StandInDisc.Seconds(track) * 1000 / Speed / 100;
+            int pause = StandInDisc.Seconds(source) * 1000 / Speed / 100;
             aborted = false;
             Start(() => Rip(source, LocalPath(outfilname), pause));
             return 0;
@@ -144,7 +144,7 @@ namespace ActiveXStandIn
     [Guid("65491D72-FB4A-47CC-91BE-9C354E69BF28")]
     public class CddbStandIn : StandInComponent, _uFREEDB
     {
-        public short get_GetTrackTime(ref short idx) => StandInDisc.Seconds(idx);
+        public short get_GetTrackTime(ref short idx) => StandInDisc.Seconds(StandInDisc.Tracks()[idx - 1]);
 
         public string SecondsToTimeString(ref short Seconds) => (Seconds / 60) + ":" + (Seconds % 60).ToString("00");
 
