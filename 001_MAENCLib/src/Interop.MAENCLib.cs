@@ -163,8 +163,13 @@ namespace MAENCLib
                 Monitor.Enter(this);
                 try
                 {
-                    // Sinks for both events share one list, so entries for the other event are
-                    // skipped by the null check below.
+                    // The list is null before the first add and after the last remove, and
+                    // removing then does nothing. Sinks for both events share one list, so entries
+                    // for the other event are skipped by the null check below.
+                    if (this.m_aEventSinkHelpers == null)
+                    {
+                        return;
+                    }
                     int count = this.m_aEventSinkHelpers.Count;
                     for (int i = 0; i < count; i++)
                     {
@@ -226,6 +231,10 @@ namespace MAENCLib
                 Monitor.Enter(this);
                 try
                 {
+                    if (this.m_aEventSinkHelpers == null)
+                    {
+                        return;
+                    }
                     int count = this.m_aEventSinkHelpers.Count;
                     for (int i = 0; i < count; i++)
                     {

@@ -104,8 +104,11 @@ namespace DGCDRIPSTANDARDLib {
         public void remove_TimeLeft(_DDGCDRipStandardEvents_TimeLeftEventHandler a) {
             System.Threading.Monitor.Enter(this);
             try {
-                // If every handler has been removed, Init has not run again and the list is null
-                // here, so this Count read needs a prior add or a still-live list.
+                // Before the first add, and after the last handler was removed, the list is null
+                // and there is nothing to remove.
+                if (m_aEventSinkHelpers == null) {
+                    return;
+                }
                 int b = m_aEventSinkHelpers.Count;
                 int c = 0;
                 if (0 < b) {
@@ -170,7 +173,10 @@ namespace DGCDRIPSTANDARDLib {
             System.Threading.Monitor.Enter(this);
             try {
                 // After the last handler is removed the list is null until the next add runs Init,
-                // so this read assumes a handler was added since.
+                // and removing then does nothing.
+                if (m_aEventSinkHelpers == null) {
+                    return;
+                }
                 int b = m_aEventSinkHelpers.Count;
                 int c = 0;
                 if (0 < b) {
@@ -207,6 +213,23 @@ namespace DGCDRIPSTANDARDLib {
         /// </summary>
         public _DDGCDRipStandardEvents_EventProvider(object a) {
             m_ConnectionPointContainer = (System.Runtime.InteropServices.UCOMIConnectionPointContainer)a;
+        }
+        /// <summary>
+        /// The finalizer unadvises the sinks still listed and drops the connection point.
+        /// </summary>
+        ~_DDGCDRipStandardEvents_EventProvider() {
+            System.Threading.Monitor.Enter(this);
+            try {
+                if (m_aEventSinkHelpers != null) {
+                    foreach (_DDGCDRipStandardEvents_SinkHelper d in m_aEventSinkHelpers) {
+                        m_ConnectionPoint.Unadvise(d.m_dwCookie);
+                    }
+                    m_aEventSinkHelpers = null;
+                }
+                m_ConnectionPoint = null;
+            } finally {
+                System.Threading.Monitor.Exit(this);
+            }
         }
         /// <summary>
         /// Dispose runs the finalizer through reflection, then suppresses it so the cleanup does

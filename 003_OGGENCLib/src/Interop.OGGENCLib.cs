@@ -219,8 +219,25 @@ namespace OGGENCLib
         }
 
         /// <summary>
-        /// Reflection calls Object.Finalize for cleanup, then SuppressFinalize stops the collector
-        /// from running it again.
+        /// Unadvises the sinks still listed and drops the connection point.
+        /// </summary>
+        ~_DOggEncEvents_EventProvider()
+        {
+            lock(this)
+            {
+                if(null != m_aEventSinkHelpers)
+                {
+                    foreach(_DOggEncEvents_SinkHelper pSink in m_aEventSinkHelpers)
+                        m_ConnectionPoint.Unadvise(pSink.m_dwCookie);
+                    m_aEventSinkHelpers = null;
+                }
+                m_ConnectionPoint = null;
+            }
+        }
+
+        /// <summary>
+        /// Reflection calls Finalize, which runs the destructor above for cleanup, then
+        /// SuppressFinalize stops the collector from running it again.
         /// </summary>
         public void Dispose()
         {

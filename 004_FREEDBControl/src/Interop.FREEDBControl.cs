@@ -207,6 +207,10 @@ namespace FREEDBControl {
 		public void remove_ProtocolError(__uFREEDB_ProtocolErrorEventHandler handler) {
 			int icookie = 0;
 			lock(this) {
+				// The list is null before the first add and after the last remove.
+				if (m_aEventSinkHelpers == null) {
+					return;
+				}
 				int count = m_aEventSinkHelpers.Count;
 				if (0 < count) {
 					do {
@@ -236,6 +240,21 @@ namespace FREEDBControl {
 		/// </summary>
 		public __uFREEDB_EventProvider(object connectionPointContainer) {
 			m_ConnectionPointContainer = (IConnectionPointContainer) connectionPointContainer;
+		}
+
+		/// <summary>
+		/// Unadvises the sinks still listed and drops the connection point. Dispose runs it.
+		/// </summary>
+		~__uFREEDB_EventProvider() {
+			lock(this) {
+				if (m_aEventSinkHelpers != null) {
+					foreach (__uFREEDB_SinkHelper helper in m_aEventSinkHelpers) {
+						m_ConnectionPoint.Unadvise(helper.m_dwCookie);
+					}
+					m_aEventSinkHelpers = null;
+				}
+				m_ConnectionPoint = null;
+			}
 		}
 
 		public void Dispose() {

@@ -125,9 +125,13 @@ namespace DGPNORMLib
             // a handler added twice stays connected once.
             lock(this)
             {
-                // Removing a delegate that was never added changes nothing. The count is never
-                // zero here while the list exists, since the list is set to null when its last
-                // sink goes.
+                // Removing a delegate that was never added changes nothing. The list is null
+                // before the first add and after its last sink goes, and the count is never zero
+                // while it exists.
+                if ((m_aEventSinkHelpers == null))
+                {
+                    return;
+                }
                 int count = m_aEventSinkHelpers.Count;
                 int index = 0;
                 if ((0 < count))
@@ -169,6 +173,25 @@ namespace DGPNORMLib
         public _DDGPNormEvents_EventProvider(object container)
         {
             m_ConnectionPointContainer = ((System.Runtime.InteropServices.UCOMIConnectionPointContainer)(container));
+        }
+        
+        /// <summary>
+        /// Unadvises the sinks still listed and drops the connection point. Dispose runs it.
+        /// </summary>
+        ~_DDGPNormEvents_EventProvider()
+        {
+            lock(this)
+            {
+                if ((m_aEventSinkHelpers != null))
+                {
+                    foreach (_DDGPNormEvents_SinkHelper _sinkHelper in m_aEventSinkHelpers)
+                    {
+                        m_ConnectionPoint.Unadvise(_sinkHelper.m_dwCookie);
+                    }
+                    m_aEventSinkHelpers = null;
+                }
+                m_ConnectionPoint = null;
+            }
         }
         
         public void Dispose()
