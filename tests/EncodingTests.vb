@@ -50,16 +50,23 @@ Public Class EncodingTests
         Person.OnUiThread(
             Sub()
                 Dim output = Person.NewFolder()
-                Using main As New alrovio.MainForm, person As New Person(Person.ChooseFile(source), Person.ChooseFolder(output))
+                Using main As New alrovio.MainForm, person As New Person(Person.ChooseFile(source), Person.ChooseFolder(output), Person.ChooseFolder(output))
                     Dim ogg = Open(Of alrovio.frmoggenc)(main, main.OggMenuItem)
                     ogg.BrowseButton.PerformClick()
                     Assert.Equal("song", ogg.TitleTextBox.Text)
+                    ogg.TitleTextBox.Text = "untracked"
+                    ogg.TrackTextBox.Text = "seven"
+                    ogg.EncodeButton.PerformClick()
+                    Person.WaitFor(Function() ogg.EncodeButton.Enabled)
+                    Dim data = File.ReadAllBytes(Path.Combine(output, "untracked.ogg"))
+                    Assert.DoesNotContain("tracknumber=", Text(data, 0, data.Length))
+                    ogg.TitleTextBox.Text = "song"
                     ogg.ArtistTextBox.Text = "Artist"
                     ogg.AlbumTextBox.Text = "Album"
                     ogg.TrackTextBox.Text = "7"
                     ogg.EncodeButton.PerformClick()
                     Person.WaitFor(Function() ogg.EncodeButton.Enabled)
-                    Dim data = File.ReadAllBytes(Path.Combine(output, "song.ogg"))
+                    data = File.ReadAllBytes(Path.Combine(output, "song.ogg"))
                     Dim all = Text(data, 0, data.Length)
                     For Each comment In {"title=song", "artist=Artist", "album=Album", "tracknumber=7"}
                         Assert.Contains(comment, all)
@@ -91,6 +98,29 @@ Public Class EncodingTests
     End Sub
 
     <Fact>
+    Public Sub EncodeWithTheFolderChoiceCancelledWritesNothing()
+        Person.OnUiThread(
+            Sub()
+                Using main As New alrovio.MainForm
+                    Dim mp3 = Open(Of alrovio.Mp3EncoderForm)(main, main.Mp3MenuItem)
+                    Dim ogg = Open(Of alrovio.frmoggenc)(main, main.OggMenuItem)
+                    Dim monkey = Open(Of alrovio.frmmonkenc)(main, main.MonkeyMenuItem)
+                    For Each window In {New With {.Browse = mp3.BrowseButton, .Encode = mp3.EncodeButton, .Output = "/song.mp3"},
+                                        New With {.Browse = ogg.BrowseButton, .Encode = ogg.EncodeButton, .Output = "/song.ogg"},
+                                        New With {.Browse = monkey.BrowseButton, .Encode = monkey.EncodeButton, .Output = "/song.ape"}}
+                        Using person As New Person(Person.ChooseFile(source), Person.Press("Cancel"))
+                            window.Browse.PerformClick()
+                            window.Encode.PerformClick()
+                            Person.WaitFor(Function() window.Encode.Enabled)
+                            Assert.Equal(2, person.Windows.Count)
+                            Assert.False(File.Exists(window.Output))
+                        End Using
+                    Next
+                End Using
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub NormaliseWritesTheChosenFileAtTheSliderLevel()
         Person.OnUiThread(
             Sub()
@@ -110,9 +140,11 @@ Public Class EncodingTests
     End Sub
 
     <Fact>
-    Public Sub NormaliseOverTheSourceReplacesItAndLeavesNoTemporaryFile()
+    Public Sub NormaliseOverTheSourceReplacesItAndKeepsAFileAnEarlierRunLeft()
         Person.OnUiThread(
             Sub()
+                Dim earlier = Path.Combine(Application.StartupPath, "ac.tmp")
+                File.WriteAllText(earlier, "left by an earlier run")
                 Using main As New alrovio.MainForm, person As New Person(Person.ChooseFile(source), Person.ChooseFile(source), Person.Press("OK"))
                     Dim norm = Open(Of alrovio.frmnormalise)(main, main.NormaliseMenuItem)
                     norm.BrowseButton.PerformClick()
@@ -120,7 +152,9 @@ Public Class EncodingTests
                     Person.WaitFor(Function() Not norm.OwnedForms.Single().Visible)
                     Assert.Equal(3, person.Windows.Count)
                     Assert.Equal(1, Person.Peak(source), 2)
-                    Assert.False(File.Exists(Path.Combine(Application.StartupPath, "ac.tmp")))
+                    Assert.Equal({earlier}, Directory.GetFiles(Application.StartupPath, "ac*.tmp"))
+                    Assert.Equal("left by an earlier run", File.ReadAllText(earlier))
+                    File.Delete(earlier)
                 End Using
             End Sub)
     End Sub

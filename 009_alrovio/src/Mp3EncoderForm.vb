@@ -49,6 +49,7 @@ Public Class Mp3EncoderForm
         End If
         'Determine output path
         strOutput = PathUtils.SelectOutputDirectory()
+        If strOutput = "" Then Exit Sub
         Me.EncodeButton.Enabled = False
         'Build encode string
         strOptions = "-h -b " & Me.BitrateComboBox.SelectedItem & " -p --tt " & Chr(34) & EscapeArgument(Me.TitleTextBox.Text) & Chr(34) & " --tl " & Chr(34) & EscapeArgument(Me.AlbumTextBox.Text) & Chr(34)

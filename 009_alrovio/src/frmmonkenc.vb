@@ -53,6 +53,7 @@ Partial Public Class frmmonkenc
 
    Private Sub EncodeButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EncodeButton.Click
       Dim folder As String = CStr(PathUtils.SelectOutputDirectory())
+      If folder = "" Then Exit Sub
       EncodeButton.Enabled = False
       frmencstatus1.Owner = Me
       frmencstatus1.Show()

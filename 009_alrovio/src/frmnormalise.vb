@@ -12,8 +12,9 @@ Public Class frmnormalise
 
     Private stat As New frmencstatus
     ''' <summary>
-    ''' Fixed path beside the executable. When saving over the source, the source is moved here and
-    ''' the PercentDone handler deletes it.
+    ''' Path beside the executable, named anew by each Normalise so that a file left by a run that
+    ''' never finished is neither in the way nor deleted. When saving over the source, the source is
+    ''' moved here and the PercentDone handler deletes it.
     ''' </summary>
     Dim temp As String = Application.StartupPath & "\ac.tmp"
 
@@ -55,6 +56,7 @@ Public Class frmnormalise
 
         stat.Owner = Me
         stat.Show()
+        temp = Application.StartupPath & "\ac" & Guid.NewGuid().ToString("N") & ".tmp"
         If OpenDialog.FileName = SaveDialog.FileName Then
             'Have to do something complicted because NORM will not
             'override a file with the same name

@@ -47,6 +47,7 @@ Public Class frmoggenc
             Exit Sub
         Else
             Dim filename As String = CStr(PathUtils.SelectOutputDirectory())
+            If filename = "" Then Exit Sub
             EncodeButton.Enabled = False
             ' The combo's only item is " 96", so the bitrate string becomes " 96000".
             Encoder.bitrate = BitrateComboBox.SelectedItem & "000"
@@ -54,8 +55,8 @@ Public Class frmoggenc
             Encoder.Title = TitleTextBox.Text
             Encoder.Artist = ArtistTextBox.Text
             Encoder.Album = AlbumTextBox.Text
-            If TrackTextBox.Text <> "" Then
-                ' CInt needs a numeric track entry.
+            ' A track entry that is not a number is left out, as an empty one is.
+            If IsNumeric(TrackTextBox.Text) Then
                 Encoder.tracknumber = CInt(TrackTextBox.Text)
             End If
             Encoder.savefilename = filename & "\" & TitleTextBox.Text & ".ogg"
