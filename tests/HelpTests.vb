@@ -11,7 +11,7 @@ Imports System.Threading
 Public Class HelpTests
 
     <Fact>
-    Public Sub UpdateAnswersNewerSameOrMissingVersionFile()
+    Public Sub UpdateAnswersNewerSameMalformedOrMissingVersionFile()
         Person.OnUiThread(
             Sub()
                 Dim probe As New TcpListener(IPAddress.Loopback, 0)
@@ -35,17 +35,25 @@ Public Class HelpTests
                                           End Sub) With {.IsBackground = True}
                 serving.Start()
                 Dim versionTemp = Path.Combine(Application.StartupPath, "ver.tmp")
-                Using person As New Person(Person.Press("No"), Person.Press("OK"), Person.Press("OK"))
+                Using person As New Person(Person.Press("No"), Person.Press("OK"), Person.Press("No"), Person.Press("OK"), Person.Press("Yes"), Person.Press("OK"))
                     versionFile = "version = 1.0.1" & vbCrLf & "url = http://127.0.0.1/download" & vbCrLf
                     alrovio.UpdateChecker.CheckForUpdate("1.0.0", url)
                     Assert.False(File.Exists(versionTemp))
                     versionFile = "version = 1.0.0" & vbCrLf & "url = http://127.0.0.1/download" & vbCrLf
                     alrovio.UpdateChecker.CheckForUpdate("1.0.0", url)
                     Assert.False(File.Exists(versionTemp))
+                    versionFile = "version = 1.10.0" & vbCrLf
+                    alrovio.UpdateChecker.CheckForUpdate("1.9.0", url)
+                    versionFile = "<html>Not here</html>"
+                    alrovio.UpdateChecker.CheckForUpdate("1.0.0", url)
+                    Assert.False(File.Exists(versionTemp))
+                    versionFile = "version = 2.0"
+                    alrovio.UpdateChecker.CheckForUpdate("1.0.0", url)
+                    Assert.False(File.Exists(versionTemp))
                     server.Close()
                     alrovio.UpdateChecker.CheckForUpdate("1.0.0", url)
                     Assert.False(File.Exists(versionTemp))
-                    Assert.Equal({"Update: Yes,No", "Update: OK", "Error: OK"}, person.Windows)
+                    Assert.Equal({"Update: Yes,No", "Update: OK", "Update: Yes,No", "Error: OK", "Update: Yes,No", "Error: OK"}, person.Windows)
                 End Using
             End Sub)
     End Sub

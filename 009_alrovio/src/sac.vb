@@ -80,6 +80,7 @@ Friend Class UpdateChecker
 
     Public Shared Sub DownloadVersionFile(ByVal urlpath As String)
         Dim s As Stream
+        Dim fs As FileStream
         Dim streamlength As Integer
         Dim byteread As Integer
         Dim contents() As Byte
@@ -103,7 +104,7 @@ Friend Class UpdateChecker
                 streamlength -= readbytes
             Loop
             Dim fn As String = Application.StartupPath & "\ver.tmp"
-            Dim fs As New FileStream(fn, FileMode.OpenOrCreate, FileAccess.Write)
+            fs = New FileStream(fn, FileMode.OpenOrCreate, FileAccess.Write)
             fs.Write(contents, 0, byteread)
             s.Close()
             fs.Close()
@@ -112,6 +113,9 @@ Friend Class UpdateChecker
             ' file is written, so CheckForUpdate compares nothing.
             MsgBox("Could Not Retrieve Update File", MsgBoxStyle.Exclamation, "Error")
 
+        Finally
+            If s IsNot Nothing Then s.Close()
+            If fs IsNot Nothing Then fs.Close()
         End Try
     End Sub
 
@@ -130,11 +134,14 @@ Friend Class UpdateChecker
             sr.Close()
 
             Dim data() As String
-            ' The separator includes the spaces. A line without " = " yields one element, and
-            ' data(1) then throws.
+            Dim newest As Version = Nothing
+            ' The separator includes the spaces. A first line without " = " and a version after
+            ' it is no version file. Versions compare by their numbers, so 1.10 is newer than 1.9.
             data = Split(cur, " = ")
 
-            If data(1) > ver Then
+            If UBound(data) < 1 OrElse Not Version.TryParse(data(1), newest) Then
+                MsgBox("Could Not Retrieve Update File", MsgBoxStyle.Exclamation, "Error")
+            ElseIf newest > New Version(ver) Then
 
 
                 If MessageBox.Show("Update Available. Go to website?", "Update", MessageBoxButtons.YesNo, MessageBoxIcon.Information) = DialogResult.Yes Then
@@ -142,7 +149,7 @@ Friend Class UpdateChecker
                     Dim updateuri As Uri = Nothing
                     ' Only an absolute http or https address is opened. Anything else is ignored
                     ' without a message.
-                    If Uri.TryCreate(data(1), UriKind.Absolute, updateuri) AndAlso (updateuri.Scheme = Uri.UriSchemeHttp OrElse updateuri.Scheme = Uri.UriSchemeHttps) Then
+                    If UBound(data) > 0 AndAlso Uri.TryCreate(data(1), UriKind.Absolute, updateuri) AndAlso (updateuri.Scheme = Uri.UriSchemeHttp OrElse updateuri.Scheme = Uri.UriSchemeHttps) Then
                         Process.Start(updateuri.AbsoluteUri)
                     End If
 
