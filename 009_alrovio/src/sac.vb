@@ -106,8 +106,6 @@ Friend Class UpdateChecker
             Dim fn As String = Application.StartupPath & "\ver.tmp"
             fs = New FileStream(fn, FileMode.OpenOrCreate, FileAccess.Write)
             fs.Write(contents, 0, byteread)
-            s.Close()
-            fs.Close()
         Catch ex As Exception
             ' Any failure, including an HTTP error status thrown by GetResponse, ends here. No
             ' file is written, so CheckForUpdate compares nothing.
