@@ -23,16 +23,13 @@ Partial Public Class frmrip
     Private Sub GetDrives()
         'Gets drives and appends to combo box list
         '=========================================
-        Dim dtotal As Long
-        Dim dintv As Long
-        Dim dints As Long
-        Dim dintf As Long
-        Dim dstra As String
+        Dim drivecount As Long
+        Dim drivename As String
         Dim I As Integer
         DriveComboBox.Items.Clear()
-        dtotal = CdRipper.GetDriveCount
-        For I = 0 To dtotal - 1
-            dstra = ""
+        drivecount = CdRipper.GetDriveCount
+        For I = 0 To drivecount - 1
+            drivename = ""
 
             'Get ID
             '======
@@ -40,24 +37,24 @@ Partial Public Class frmrip
 
             'Get vendor string
             '=================
-            dintv = CdRipper.GetVendorID(lDriveID)
+            CdRipper.GetVendorID(lDriveID)
             ' Each Get call leaves its text in strBuf, so it is read straight after the call,
             ' before the next call replaces it.
-            dstra = CdRipper.strBuf
+            drivename = CdRipper.strBuf
 
             'Get product id
             '==============
-            dints = CdRipper.GetProductID(lDriveID)
-            dstra = dstra & " " & CdRipper.strBuf
+            CdRipper.GetProductID(lDriveID)
+            drivename = drivename & " " & CdRipper.strBuf
 
             'Get firmware revision
             '=====================
-            dintf = CdRipper.GetFirmwareRev(lDriveID)
-            dstra = dstra & " " & CdRipper.strBuf
+            CdRipper.GetFirmwareRev(lDriveID)
+            drivename = drivename & " " & CdRipper.strBuf
 
             'Append to combo box
             '===================
-            DriveComboBox.Items.Add(dstra)
+            DriveComboBox.Items.Add(drivename)
         Next
         If DriveComboBox.Items.Count > 0 Then
             ' Moving the selection from none to 0 raises SelectedIndexChanged, which sets lDriveID
@@ -72,8 +69,7 @@ Partial Public Class frmrip
         '===================================
 
         Try
-            Dim dstr As String
-            dstr = CdRipper.CDInfo(lDriveID)
+            CdRipper.CDInfo(lDriveID)
             Dim ntracks As Integer
             ntracks = CdRipper.TotalTracks
             If ntracks < 1 Then
@@ -92,35 +88,34 @@ Partial Public Class frmrip
         lDriveID = CdRipper.GetDriveID(DriveComboBox.SelectedIndex)
         Call GetCDTracks()
     End Sub
-    Private Sub GetTrackNames(ByVal intvm As Integer)
+    Private Sub GetTrackNames(ByVal trackcount As Integer)
 
-        Dim dnewkey As String
+        Dim trackname As String
         Dim I As Integer
 
         'Add each song to list box
         '=========================================
         TrackListBox.Items.Clear()
-        For I = 1 To intvm
-            Dim intseconds As Short = CddbControl.GetTrackTime(I)
-            Dim strseconds As String = intseconds
+        For I = 1 To trackcount
+            Dim seconds As Short = CddbControl.GetTrackTime(I)
             ' Pads one-digit numbers, giving "Track 03" rather than "Track 3".
             If I < 10 Then
-                dnewkey = "Track 0" & I & "  (" & CddbControl.SecondsToTimeString(strseconds) & ")"
+                trackname = "Track 0" & I & "  (" & CddbControl.SecondsToTimeString(seconds) & ")"
             Else
-                dnewkey = "Track " & I & "  (" & CddbControl.SecondsToTimeString(strseconds) & ")"
+                trackname = "Track " & I & "  (" & CddbControl.SecondsToTimeString(seconds) & ")"
             End If
-            TrackListBox.Items.Add(dnewkey)
+            TrackListBox.Items.Add(trackname)
         Next
 
     End Sub
-    Private Sub RipTrack(ByVal strtrk As String, ByVal intti As Integer)
+    Private Sub RipTrack(ByVal trackname As String, ByVal row As Integer)
         'Rips a track
         Dim path As String
 
         ' The trimmed list text becomes the WAV file name inside StrOutPath.
-        strtrk = PathUtils.TrimTitleSuffix(strtrk)
-        path = StrOutPath & "\" & strtrk & ".wav"
-        StatusBar.Text = "Ripping " & strtrk
+        trackname = PathUtils.TrimTitleSuffix(trackname)
+        path = StrOutPath & "\" & trackname & ".wav"
+        StatusBar.Text = "Ripping " & trackname
         ripstat.PercentLabel.Text = "0%"
         ripstat.Progress.Minimum = 0
         ripstat.Progress.Maximum = 100
@@ -130,7 +125,7 @@ Partial Public Class frmrip
         ripstat.Show()
         ' The list row is zero-based and disc tracks start at one, so list row 0 rips track 1.
         ' Progress then arrives through CdRipper_PercentDone.
-        CdRipper.RipWave(lDriveID, path, intti + 1, 0)
+        CdRipper.RipWave(lDriveID, path, row + 1, 0)
 
     End Sub
 
@@ -140,8 +135,6 @@ Partial Public Class frmrip
     End Sub
     Private Sub RipButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RipButton.Click
         'Rip
-        Dim chk As Boolean
-        chk = True
         StrOutPath = PathUtils.SelectOutputDirectory()
         ' An empty path means no folder was chosen, so nothing is ripped.
         If StrOutPath = "" Then Exit Sub
@@ -151,12 +144,12 @@ Partial Public Class frmrip
         'Rip checked tracks to wav files named after the track
         '===========================================
         Dim x As Integer
-        Dim newstr As String
+        Dim trackname As String
         For x = 0 To TrackListBox.Items.Count - 1
-            If TrackListBox.GetItemChecked(x) = chk Then
-                newstr = TrackListBox.Items(x)
+            If TrackListBox.GetItemChecked(x) Then
+                trackname = TrackListBox.Items(x)
                 ' Passes the zero-based row, and RipTrack adds one.
-                RipTrack(newstr, x)
+                RipTrack(trackname, x)
                 Me.ripstat.Refresh()
                 ' Waits with the UI still responsive until PercentDone hides the status window at
                 ' 100%, so only one track is ripped at a time.
@@ -169,10 +162,10 @@ Partial Public Class frmrip
     End Sub
 
     Private Sub CdRipper_PercentDone(ByVal sender As Object, ByVal e As AxDGCDRIPSTANDARDLib._DDGCDRipStandardEvents_PercentDoneEvent) Handles CdRipper.PercentDone
-        Dim intp As Integer
-        intp = CInt(e.nPercent)
-        ripstat.Progress.Value = intp
-        ripstat.PercentLabel.Text = intp & "%"
+        Dim percent As Integer
+        percent = CInt(e.nPercent)
+        ripstat.Progress.Value = percent
+        ripstat.PercentLabel.Text = percent & "%"
         ' The abort flag is compared as the string "true", not as a Boolean.
         If PathUtils.Aborted = "true" Then
             CdRipper.AbortJob()
