@@ -19,12 +19,12 @@ Public Class Mp3EncoderForm
         Me.BitrateComboBox.SelectedIndex = 0
         Me.EncodeButton.Enabled = False
         'Determine Artist, Album, Year
-        Me.ArtistTextBox.Text = PathUtils.ProfileName
-        Me.AlbumTextBox.Text = PathUtils.DestinationPath
-        Me.YearTextBox.Text = PathUtils.OutputFormat
+        Me.ArtistTextBox.Text = PathUtils.TrackArtist
+        Me.AlbumTextBox.Text = PathUtils.TrackAlbum
+        Me.YearTextBox.Text = PathUtils.TrackYear
         Me.GenreComboBox.SelectedIndex = 0
-        If PathUtils.AppSettings <> "" Then
-            Me.GenreComboBox.SelectedItem = PathUtils.AppSettings
+        If PathUtils.TrackGenre <> "" Then
+            Me.GenreComboBox.SelectedItem = PathUtils.TrackGenre
         End If
     End Sub
 

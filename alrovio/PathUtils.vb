@@ -1,9 +1,9 @@
 Module PathUtils
     Public Aborted As String
-    Public DestinationPath As String
-    Public ProfileName As String
-    Public OutputFormat As String
-    Public AppSettings As String
+    Public TrackAlbum As String
+    Public TrackArtist As String
+    Public TrackYear As String
+    Public TrackGenre As String
     ''' <summary>
     ''' Returns Nothing on cancel; trailing backslashes are trimmed, so "C:\" gives "C:".
     ''' </summary>
@@ -27,17 +27,16 @@ Module PathUtils
         ' Keeps text before the second colon; a path without a colon throws.
         GetDrivePrefix = d(0) & ":" & d(1)
     End Function
-    Public Function TrimTitleSuffix(ByVal dirname As String)
-        Dim d As String() = Split(dirname, "  (")
+    Public Function TrimTitleSuffix(ByVal title As String)
+        Dim d As String() = Split(title, "  (")
         TrimTitleSuffix = d(0)
     End Function
-    Public Function GetFileBaseName(ByVal dirname As String)
+    Public Function GetFileBaseName(ByVal filepath As String)
         ' The file dialogs give "/" paths under Mono, so both separators end a folder.
-        Dim d As String() = dirname.Split("\"c, "/"c)
-        Dim l As Integer = d.Length - 1
-        dirname = d(l)
+        Dim d As String() = filepath.Split("\"c, "/"c)
+        Dim filename As String = d(d.Length - 1)
         ' Cuts at the first dot: "C:\a\t.01.wav" gives "t".
-        d = Split(dirname, ".")
+        d = Split(filename, ".")
         GetFileBaseName = d(0)
     End Function
 

@@ -12,12 +12,12 @@ Partial Public Class frmmonkenc
 
    End Sub
 
-   Private intcompress As Integer
-   Dim frmencstatus1 As frmencstatus = New frmencstatus
+   Private compressionlevel As Integer
+   Dim statusForm As frmencstatus = New frmencstatus
 
    Private Sub frmmonkenc_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-      ' Setting the index here raises SelectedIndexChanged, so intcompress starts at 1000 rather
-      ' than 0.
+      ' Setting the index here raises SelectedIndexChanged, so compressionlevel starts at 1000
+      ' rather than 0.
       CompressionCombo.SelectedIndex = 0
       EncodeButton.Enabled = False
    End Sub
@@ -35,19 +35,19 @@ Partial Public Class frmmonkenc
    Private Sub CompressionCombo_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CompressionCombo.SelectedIndexChanged
       ' Index 0 to 3 maps to 1000 to 4000 in steps of 1000; any other index keeps the last value.
       If CompressionCombo.SelectedIndex() = 0 Then
-         intcompress = 1000
+         compressionlevel = 1000
       End If
 
       If CompressionCombo.SelectedIndex() = 1 Then
-         intcompress = CInt(2000)
+         compressionlevel = 2000
       End If
 
       If CompressionCombo.SelectedIndex() = 2 Then
-         intcompress = 3000
+         compressionlevel = 3000
       End If
 
       If CompressionCombo.SelectedIndex() = 3 Then
-         intcompress = CInt(4000)
+         compressionlevel = 4000
       End If
    End Sub
 
@@ -55,10 +55,10 @@ Partial Public Class frmmonkenc
       Dim folder As String = CStr(PathUtils.SelectOutputDirectory())
       If folder = "" Then Exit Sub
       EncodeButton.Enabled = False
-      frmencstatus1.Owner = Me
-      frmencstatus1.Show()
+      statusForm.Owner = Me
+      statusForm.Show()
       ' The job ends in Encoder_PercentDone at 100.
-      Encoder.Compress(OpenFile.FileName, folder & "\" & CStr(PathUtils.GetFileBaseName(OpenFile.FileName)) & ".ape", intcompress)
+      Encoder.Compress(OpenFile.FileName, folder & "\" & CStr(PathUtils.GetFileBaseName(OpenFile.FileName)) & ".ape", compressionlevel)
    End Sub
 
    Private Sub Encoder_TimeLeft(ByVal sender As System.Object, ByVal e As AxMAENCLib._DMAEncEvents_TimeLeftEvent) Handles Encoder.TimeLeft
@@ -67,12 +67,12 @@ Partial Public Class frmmonkenc
 
    Private Sub Encoder_PercentDone(ByVal sender As System.Object, ByVal e As AxMAENCLib._DMAEncEvents_PercentDoneEvent) Handles Encoder.PercentDone
       Dim intpercent As Integer = CInt(e.nPercent)
-      frmencstatus1.EncodeProgress.Value = intpercent
-      frmencstatus1.PercentLabel.Text = CStr(intpercent) & "%"
+      statusForm.EncodeProgress.Value = intpercent
+      statusForm.PercentLabel.Text = CStr(intpercent) & "%"
       ' The status window is hidden rather than closed, so the same instance can be shown again.
       If e.nPercent = 100 Then
-         frmencstatus1.EncodeProgress.Value = 0
-         frmencstatus1.Hide()
+         statusForm.EncodeProgress.Value = 0
+         statusForm.Hide()
          EncodeButton.Enabled = True
       End If
    End Sub

@@ -10,7 +10,7 @@ Public Class frmnormalise
 
     End Sub
 
-    Private stat As New frmencstatus
+    Private statusForm As New frmencstatus
     ''' <summary>
     ''' Path beside the executable, named anew by each Normalise so that a file left by a run that
     ''' never finished is neither in the way nor deleted. When saving over the source, the source is
@@ -24,7 +24,7 @@ Public Class frmnormalise
         ' 100 matches the initial "100%" label text.
         LevelTrack.Value = 100
         NormaliseButton.Enabled = False
-        stat.Text = "Normalise WAV File"
+        statusForm.Text = "Normalise WAV File"
     End Sub
 
     Private Sub LevelTrack_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LevelTrack.Scroll
@@ -44,8 +44,8 @@ Public Class frmnormalise
 
     'CMD NORMALISE------------------------------------
     Public Sub cmdnormalise_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NormaliseButton.Click
-        Dim norm As Integer
-        norm = LevelTrack.Value
+        Dim level As Integer
+        level = LevelTrack.Value
         If SaveDialog.ShowDialog = DialogResult.Cancel Then
             Exit Sub
         Else
@@ -54,29 +54,29 @@ Public Class frmnormalise
             End If
         End If
 
-        stat.Owner = Me
-        stat.Show()
+        statusForm.Owner = Me
+        statusForm.Show()
         temp = Application.StartupPath & "\ac" & Guid.NewGuid().ToString("N") & ".tmp"
         If OpenDialog.FileName = SaveDialog.FileName Then
             'Have to do something complicted because NORM will not
             'override a file with the same name
             System.IO.File.Move(OpenDialog.FileName, temp)
-            Normaliser.Normalize(temp, SaveDialog.FileName, norm)
+            Normaliser.Normalize(temp, SaveDialog.FileName, level)
         Else
-            Normaliser.Normalize(FilePathLabel.Text, SaveDialog.FileName, norm)
+            Normaliser.Normalize(FilePathLabel.Text, SaveDialog.FileName, level)
         End If
     End Sub
 
     Private Sub Normaliser_PercentDone(ByVal sender As Object, ByVal e As AxDGPNORMLib._DDGPNormEvents_PercentDoneEvent) Handles Normaliser.PercentDone
         Dim percent As Int32
         percent = CInt(e.nPercent)
-        stat.EncodeProgress.Value = percent
-        stat.PercentLabel.Text = percent & "%"
+        statusForm.EncodeProgress.Value = percent
+        statusForm.PercentLabel.Text = percent & "%"
         ' Cleanup runs only when the control reports exactly 100. The bar is reset so the next run
         ' starts from zero.
         If e.nPercent = 100 Then
-            stat.Hide()
-            stat.EncodeProgress.Value = 0
+            statusForm.Hide()
+            statusForm.EncodeProgress.Value = 0
             ' In the overwrite case this deletes the moved original, so only the normalised output
             ' remains.
             If System.IO.File.Exists(temp) Then

@@ -9,8 +9,8 @@ Public Class frmoggenc
         ' Select the only bitrate so SelectedItem is never Nothing when encoding.
         BitrateComboBox.SelectedIndex = 0
         EncodeButton.Enabled = False
-        ArtistTextBox.Text = PathUtils.ProfileName
-        AlbumTextBox.Text = PathUtils.DestinationPath
+        ArtistTextBox.Text = PathUtils.TrackArtist
+        AlbumTextBox.Text = PathUtils.TrackAlbum
     End Sub
 
     Private Sub BrowseButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BrowseButton.Click
@@ -18,7 +18,7 @@ Public Class frmoggenc
         ' An empty name means no file was chosen, so Encode stays disabled.
         If SourceFileDialog.FileName = "" Then Exit Sub
         FileLabel.Text = SourceFileDialog.FileName
-        TitleTextBox.Text = CStr(PathUtils.GetFileBaseName(SourceFileDialog.FileName))
+        TitleTextBox.Text = PathUtils.GetFileBaseName(SourceFileDialog.FileName)
         EncodeButton.Enabled = True
     End Sub
 
@@ -46,8 +46,8 @@ Public Class frmoggenc
             MessageBox.Show("Please enter a track title", "Oops", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         Else
-            Dim filename As String = CStr(PathUtils.SelectOutputDirectory())
-            If filename = "" Then Exit Sub
+            Dim folder As String = PathUtils.SelectOutputDirectory()
+            If folder = "" Then Exit Sub
             EncodeButton.Enabled = False
             ' The combo's only item is " 96", so the bitrate string becomes " 96000".
             Encoder.bitrate = BitrateComboBox.SelectedItem & "000"
@@ -59,9 +59,9 @@ Public Class frmoggenc
             If IsNumeric(TrackTextBox.Text) Then
                 Encoder.tracknumber = CInt(TrackTextBox.Text)
             End If
-            Encoder.savefilename = filename & "\" & TitleTextBox.Text & ".ogg"
+            Encoder.savefilename = folder & "\" & TitleTextBox.Text & ".ogg"
             statusForm.Owner = Me
-            statusForm.Text = "Encoding " & filename & "\" & TitleTextBox.Text & ".ogg"
+            statusForm.Text = "Encoding " & folder & "\" & TitleTextBox.Text & ".ogg"
             statusForm.Show()
             Encoder.Encode()
         End If
