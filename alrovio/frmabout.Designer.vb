@@ -17,16 +17,16 @@ Partial Public Class frmabout
     Friend WithEvents VersionLabel As System.Windows.Forms.Label
     Friend WithEvents WebLink As System.Windows.Forms.LinkLabel
     Friend WithEvents EmailLink As System.Windows.Forms.LinkLabel
-    Friend WithEvents Label1 As System.Windows.Forms.Label
-    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents FreedbLabel As System.Windows.Forms.Label
+    Friend WithEvents CompanyLabel As System.Windows.Forms.Label
     Friend WithEvents AboutPicture As System.Windows.Forms.PictureBox
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
         Me.AboutPicture = New System.Windows.Forms.PictureBox()
         Me.VersionLabel = New System.Windows.Forms.Label()
-        Me.Label2 = New System.Windows.Forms.Label()
+        Me.CompanyLabel = New System.Windows.Forms.Label()
         Me.WebLink = New System.Windows.Forms.LinkLabel()
         Me.EmailLink = New System.Windows.Forms.LinkLabel()
-        Me.Label1 = New System.Windows.Forms.Label()
+        Me.FreedbLabel = New System.Windows.Forms.Label()
         Me.SuspendLayout()
         '
         'AboutPicture
@@ -46,13 +46,13 @@ Partial Public Class frmabout
         Me.VersionLabel.TabIndex = 1
         Me.VersionLabel.Text = "Audio Cobolt DEMO"
         '
-        'Label2
+        'CompanyLabel
         '
-        Me.Label2.Location = New System.Drawing.Point(96, 40)
-        Me.Label2.Name = "Label2"
-        Me.Label2.Size = New System.Drawing.Size(216, 16)
-        Me.Label2.TabIndex = 2
-        Me.Label2.Text = "EVRITRA Software"
+        Me.CompanyLabel.Location = New System.Drawing.Point(96, 40)
+        Me.CompanyLabel.Name = "Label2"
+        Me.CompanyLabel.Size = New System.Drawing.Size(216, 16)
+        Me.CompanyLabel.TabIndex = 2
+        Me.CompanyLabel.Text = "EVRITRA Software"
         '
         'WebLink
         '
@@ -72,19 +72,19 @@ Partial Public Class frmabout
         Me.EmailLink.TabStop = True
         Me.EmailLink.Text = "software@almenia.example"
         '
-        'Label1
+        'FreedbLabel
         '
-        Me.Label1.Location = New System.Drawing.Point(96, 112)
-        Me.Label1.Name = "lblfreedb"
-        Me.Label1.Size = New System.Drawing.Size(216, 16)
-        Me.Label1.TabIndex = 5
-        Me.Label1.Text = "CD track data: www.freedb.org"
+        Me.FreedbLabel.Location = New System.Drawing.Point(96, 112)
+        Me.FreedbLabel.Name = "lblfreedb"
+        Me.FreedbLabel.Size = New System.Drawing.Size(216, 16)
+        Me.FreedbLabel.TabIndex = 5
+        Me.FreedbLabel.Text = "CD track data: www.freedb.org"
         '
         'frmabout
         '
         Me.AutoScaleBaseSize = New System.Drawing.Size(6, 15)
         Me.ClientSize = New System.Drawing.Size(328, 144)
-        Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.Label1, Me.EmailLink, Me.WebLink, Me.Label2, Me.VersionLabel, Me.AboutPicture})
+        Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.FreedbLabel, Me.EmailLink, Me.WebLink, Me.CompanyLabel, Me.VersionLabel, Me.AboutPicture})
         Me.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedToolWindow
         Me.Name = "frmabout"

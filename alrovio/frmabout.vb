@@ -14,7 +14,7 @@ Public Class frmabout
     ''' Clicking the picture closes the box. Each menu click builds a new instance, so disposing
     ''' it loses nothing.
     ''' </summary>
-    Private Sub lblclose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AboutPicture.Click
+    Private Sub picabout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AboutPicture.Click
         Me.Dispose()
     End Sub
 
@@ -29,7 +29,7 @@ Public Class frmabout
     ''' <summary>
     ''' The label is clickable and opens the freedb site.
     ''' </summary>
-    Private Sub lblfreedb_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label1.Click
+    Private Sub lblfreedb_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FreedbLabel.Click
         Process.Start("http://www.freedb.org")
     End Sub
 

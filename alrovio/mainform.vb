@@ -8,13 +8,10 @@ Imports System.Math
 ''' </summary>
 Public Class MainForm
 
-    Private cdrip As New UpdateChecker
+    Private updater As New UpdateChecker
     Private frmripper As New frmrip
     Private frmoggencoder As New frmoggenc
-    ''' <summary>
-    ''' Holds the window opened by the MP3 menu item.
-    ''' </summary>
-    Private frmapecodecoder As New Mp3EncoderForm
+    Private frmmp3encoder As New Mp3EncoderForm
     Private frmnormalisewav As New frmnormalise
     Private frmmacencode As New frmmonkenc
 
@@ -97,20 +94,20 @@ Public Class MainForm
     End Sub
 
     Private Sub mnump3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Mp3MenuItem.Click
-        If IsNothing(frmapecodecoder) = False Then
-            If frmapecodecoder.IsDisposed = False Then
-                frmapecodecoder.MdiParent = Me
+        If IsNothing(frmmp3encoder) = False Then
+            If frmmp3encoder.IsDisposed = False Then
+                frmmp3encoder.MdiParent = Me
             Else
-                frmapecodecoder = New Mp3EncoderForm
-                frmapecodecoder.MdiParent = Me
+                frmmp3encoder = New Mp3EncoderForm
+                frmmp3encoder.MdiParent = Me
             End If
         Else
-            frmapecodecoder = New Mp3EncoderForm
-            frmapecodecoder.MdiParent = Me
+            frmmp3encoder = New Mp3EncoderForm
+            frmmp3encoder.MdiParent = Me
         End If
 
         Refresh()
-        frmapecodecoder.Show()
+        frmmp3encoder.Show()
     End Sub
 
     ''' <summary>
@@ -118,10 +115,10 @@ Public Class MainForm
     ''' stays above the main window and closes with it.
     ''' </summary>
     Private Sub mnuabout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AboutMenuItem.Click
-        Dim frmabouy As New frmabout
+        Dim frmaboutbox As New frmabout
 
-        frmabouy.Owner = Me
-        frmabouy.Show()
+        frmaboutbox.Owner = Me
+        frmaboutbox.Show()
     End Sub
 
     Private Sub mnunorm_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NormaliseMenuItem.Click
@@ -158,7 +155,7 @@ Public Class MainForm
         Dim ver As String = Application.ProductVersion
         Dim url As String = "http://www.almenia.example/software/ksacver.txt"
 
-        cdrip.CheckForUpdate(ver, url)
+        updater.CheckForUpdate(ver, url)
     End Sub
 
     Private Sub mnumonkey_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MonkeyMenuItem.Click

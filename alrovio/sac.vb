@@ -10,8 +10,6 @@ Imports System.Net
 ''' </summary>
 Public Class dirbrowser
 
-    Inherits System.Windows.Forms.Design.FolderNameEditor
-
     Private browsertext As String = "Choose a Directory..."
 
     Private returnedpath As String = ""
@@ -81,7 +79,7 @@ Friend Class UpdateChecker
     Public Shared Sub DownloadVersionFile(ByVal urlpath As String)
         Dim s As Stream
         Dim fs As FileStream
-        Dim streamlength As Integer
+        Dim bytesleft As Integer
         Dim byteread As Integer
         Dim contents() As Byte
         Try
@@ -91,17 +89,17 @@ Friend Class UpdateChecker
             ' ReDim takes an upper bound, so the buffer holds 100001 bytes. Any response beyond
             ' that is dropped.
             ReDim contents(100000)
-            streamlength = contents.Length
+            bytesleft = contents.Length
             byteread = 0
-            Do While streamlength > 0
+            Do While bytesleft > 0
                 ' Read may return fewer bytes than asked, so the loop runs until the buffer is
                 ' full or Read returns 0 at end of stream.
-                Dim readbytes As Integer = s.Read(contents, byteread, streamlength)
+                Dim readbytes As Integer = s.Read(contents, byteread, bytesleft)
                 If readbytes = 0 Then
                     Exit Do
                 End If
                 byteread += readbytes
-                streamlength -= readbytes
+                bytesleft -= readbytes
             Loop
             Dim fn As String = Application.StartupPath & "\ver.tmp"
             fs = New FileStream(fn, FileMode.OpenOrCreate, FileAccess.Write)
@@ -118,24 +116,24 @@ Friend Class UpdateChecker
     End Sub
 
     Public Shared Sub CheckForUpdate(ByVal ver As String, ByVal url As String)
-        Dim cur, latest As String
+        Dim versionline, addressline As String
         Dim sr As StreamReader
         Dim f As String = Application.StartupPath & "\ver.tmp"
 
         DownloadVersionFile(url)
 
-        If File.Exists((f)) = True Then
+        If File.Exists(f) = True Then
 
             sr = New StreamReader(f)
-            cur = sr.ReadLine()
-            latest = sr.ReadLine()
+            versionline = sr.ReadLine()
+            addressline = sr.ReadLine()
             sr.Close()
 
             Dim data() As String
             Dim newest As Version = Nothing
             ' The separator includes the spaces. A first line without " = " and a version after
             ' it is no version file. Versions compare by their numbers, so 1.10 is newer than 1.9.
-            data = Split(cur, " = ")
+            data = Split(versionline, " = ")
 
             If UBound(data) < 1 OrElse Not Version.TryParse(data(1), newest) Then
                 MsgBox("Could Not Retrieve Update File", MsgBoxStyle.Exclamation, "Error")
@@ -143,7 +141,7 @@ Friend Class UpdateChecker
 
 
                 If MessageBox.Show("Update Available. Go to website?", "Update", MessageBoxButtons.YesNo, MessageBoxIcon.Information) = DialogResult.Yes Then
-                    data = Split(latest, " = ")
+                    data = Split(addressline, " = ")
                     Dim updateuri As Uri = Nothing
                     ' Only an absolute http or https address is opened. Anything else is ignored
                     ' without a message.
