@@ -40,32 +40,32 @@ namespace DGCDRIPSTANDARDLib {
         /// list; it runs under the caller's lock.
         /// </summary>
         void Init() {
-            System.Runtime.InteropServices.UCOMIConnectionPoint a = null;
-            System.Guid b;
-            byte[] c = new byte[16];
-            c[0] = 197;
-            c[1] = 27;
-            c[2] = 101;
-            c[3] = 32;
-            c[4] = 238;
-            c[5] = 86;
-            c[6] = 213;
-            c[7] = 17;
-            c[8] = 168;
-            c[9] = 68;
-            c[10] = 68;
-            c[11] = 69;
-            c[12] = 83;
-            c[13] = 84;
-            c[14] = 0;
-            c[15] = 0;
+            System.Runtime.InteropServices.UCOMIConnectionPoint connectionPoint = null;
+            System.Guid iid;
+            byte[] iidBytes = new byte[16];
+            iidBytes[0] = 197;
+            iidBytes[1] = 27;
+            iidBytes[2] = 101;
+            iidBytes[3] = 32;
+            iidBytes[4] = 238;
+            iidBytes[5] = 86;
+            iidBytes[6] = 213;
+            iidBytes[7] = 17;
+            iidBytes[8] = 168;
+            iidBytes[9] = 68;
+            iidBytes[10] = 68;
+            iidBytes[11] = 69;
+            iidBytes[12] = 83;
+            iidBytes[13] = 84;
+            iidBytes[14] = 0;
+            iidBytes[15] = 0;
             // The Guid constructor reads the first three fields of the 16 bytes in little-endian
             // order and the last eight as they stand.
-            b = new System.Guid(c);
+            iid = new System.Guid(iidBytes);
             // If the control has no matching connection point this call fails and Init leaves
             // m_ConnectionPoint null.
-            m_ConnectionPointContainer.FindConnectionPoint(ref b, out a);
-            m_ConnectionPoint = (System.Runtime.InteropServices.UCOMIConnectionPoint)((object)a);
+            m_ConnectionPointContainer.FindConnectionPoint(ref iid, out connectionPoint);
+            m_ConnectionPoint = connectionPoint;
             // The list is made only here, so a fresh list pairs with each new connection point.
             m_aEventSinkHelpers = new System.Collections.ArrayList();
         }
@@ -73,7 +73,7 @@ namespace DGCDRIPSTANDARDLib {
         /// Each subscription gets its own sink and its own Advise cookie, so the control calls
         /// every subscribed handler through a separate connection.
         /// </summary>
-        public void add_TimeLeft(_DDGCDRipStandardEvents_TimeLeftEventHandler a) {
+        public void add_TimeLeft(_DDGCDRipStandardEvents_TimeLeftEventHandler handler) {
             // The provider locks itself, so adds and removes of both events are serialized against
             // each other and against the lazy Init.
             System.Threading.Monitor.Enter(this);
@@ -85,23 +85,23 @@ namespace DGCDRIPSTANDARDLib {
                 }
                 // A sink built here only carries a TimeLeft delegate, so PercentDone calls the
                 // control sends to it are ignored.
-                _DDGCDRipStandardEvents_SinkHelper b = new _DDGCDRipStandardEvents_SinkHelper();
-                int c = 0;
+                _DDGCDRipStandardEvents_SinkHelper helper = new _DDGCDRipStandardEvents_SinkHelper();
+                int cookie = 0;
                 // Advise must succeed before the sink is stored; if it throws, nothing is added to
                 // the list and no cookie is kept.
-                m_ConnectionPoint.Advise((object)b, out c);
+                m_ConnectionPoint.Advise(helper, out cookie);
                 // The cookie is what Unadvise needs later, so it is stored on the sink that the
                 // remove method finds by delegate.
-                b.m_dwCookie = c;
+                helper.m_dwCookie = cookie;
                 // The delegate is set after Advise, so an event raised in between reaches a sink
                 // whose delegate is still null and is dropped.
-                b.m_TimeLeftDelegate = a;
-                m_aEventSinkHelpers.Add((object)b);
+                helper.m_TimeLeftDelegate = handler;
+                m_aEventSinkHelpers.Add(helper);
             } finally {
                 System.Threading.Monitor.Exit(this);
             }
         }
-        public void remove_TimeLeft(_DDGCDRipStandardEvents_TimeLeftEventHandler a) {
+        public void remove_TimeLeft(_DDGCDRipStandardEvents_TimeLeftEventHandler handler) {
             System.Threading.Monitor.Enter(this);
             try {
                 // Before the first add, and after the last handler was removed, the list is null
@@ -109,25 +109,25 @@ namespace DGCDRIPSTANDARDLib {
                 if (m_aEventSinkHelpers == null) {
                     return;
                 }
-                int b = m_aEventSinkHelpers.Count;
-                int c = 0;
-                if (0 < b) {
+                int count = m_aEventSinkHelpers.Count;
+                int i = 0;
+                if (0 < count) {
                     {
                         do {
-                            _DDGCDRipStandardEvents_SinkHelper d = (_DDGCDRipStandardEvents_SinkHelper)m_aEventSinkHelpers[c];
+                            _DDGCDRipStandardEvents_SinkHelper helper = (_DDGCDRipStandardEvents_SinkHelper)m_aEventSinkHelpers[i];
                             // Delegate equality matches by target and method, so removing a
                             // handler detaches the first sink that wraps an equal delegate; if the
                             // same handler was added twice, one removal detaches only one of its
                             // sinks.
-                            if (d.m_TimeLeftDelegate != null && ((((System.Delegate)(d.m_TimeLeftDelegate)).Equals(a)) ? 1 : 0) != 0) {
+                            if (helper.m_TimeLeftDelegate != null && helper.m_TimeLeftDelegate.Equals(handler)) {
                                 // The sink is dropped from the list before Unadvise, so if
                                 // Unadvise throws, the list no longer holds its cookie and it
                                 // cannot be retried through this method.
-                                m_aEventSinkHelpers.RemoveAt(c);
-                                m_ConnectionPoint.Unadvise(d.m_dwCookie);
-                                // b is the count taken before RemoveAt, so when it was above one
+                                m_aEventSinkHelpers.RemoveAt(i);
+                                m_ConnectionPoint.Unadvise(helper.m_dwCookie);
+                                // count was taken before RemoveAt, so when it was above one
                                 // other sinks remain and the connection point stays live.
-                                if (1 < b) {
+                                if (1 < count) {
                                     break;
                                 }
                                 // The last sink is gone, so the connection point and the list are
@@ -139,8 +139,8 @@ namespace DGCDRIPSTANDARDLib {
                             }
                             // Only the index advances after a miss; a match always breaks out, so
                             // RemoveAt never shifts items under a loop that keeps running.
-                            c = checked(c + 1);
-                        } while (c < b);
+                            i = checked(i + 1);
+                        } while (i < count);
                     }
                 }
             } finally {
@@ -151,7 +151,7 @@ namespace DGCDRIPSTANDARDLib {
         /// Mirrors add_TimeLeft: one sink and one cookie per PercentDone handler, under the same
         /// lock and the same lazy Init.
         /// </summary>
-        public void add_PercentDone(_DDGCDRipStandardEvents_PercentDoneEventHandler a) {
+        public void add_PercentDone(_DDGCDRipStandardEvents_PercentDoneEventHandler handler) {
             System.Threading.Monitor.Enter(this);
             try {
                 if (m_ConnectionPoint == null) {
@@ -159,17 +159,17 @@ namespace DGCDRIPSTANDARDLib {
                 }
                 // A sink built here only carries a PercentDone delegate, so TimeLeft calls the
                 // control sends to it are ignored.
-                _DDGCDRipStandardEvents_SinkHelper b = new _DDGCDRipStandardEvents_SinkHelper();
-                int c = 0;
-                m_ConnectionPoint.Advise((object)b, out c);
-                b.m_dwCookie = c;
-                b.m_PercentDoneDelegate = a;
-                m_aEventSinkHelpers.Add((object)b);
+                _DDGCDRipStandardEvents_SinkHelper helper = new _DDGCDRipStandardEvents_SinkHelper();
+                int cookie = 0;
+                m_ConnectionPoint.Advise(helper, out cookie);
+                helper.m_dwCookie = cookie;
+                helper.m_PercentDoneDelegate = handler;
+                m_aEventSinkHelpers.Add(helper);
             } finally {
                 System.Threading.Monitor.Exit(this);
             }
         }
-        public void remove_PercentDone(_DDGCDRipStandardEvents_PercentDoneEventHandler a) {
+        public void remove_PercentDone(_DDGCDRipStandardEvents_PercentDoneEventHandler handler) {
             System.Threading.Monitor.Enter(this);
             try {
                 // After the last handler is removed the list is null until the next add runs Init,
@@ -177,30 +177,30 @@ namespace DGCDRIPSTANDARDLib {
                 if (m_aEventSinkHelpers == null) {
                     return;
                 }
-                int b = m_aEventSinkHelpers.Count;
-                int c = 0;
-                if (0 < b) {
+                int count = m_aEventSinkHelpers.Count;
+                int i = 0;
+                if (0 < count) {
                     {
                         do {
-                            _DDGCDRipStandardEvents_SinkHelper d = (_DDGCDRipStandardEvents_SinkHelper)m_aEventSinkHelpers[c];
+                            _DDGCDRipStandardEvents_SinkHelper helper = (_DDGCDRipStandardEvents_SinkHelper)m_aEventSinkHelpers[i];
                             // Same matching rule as remove_TimeLeft: the first sink whose
                             // PercentDone delegate equals the argument is detached, and at most
                             // one per call.
-                            if (d.m_PercentDoneDelegate != null && ((((System.Delegate)(d.m_PercentDoneDelegate)).Equals(a)) ? 1 : 0) != 0) {
-                                m_aEventSinkHelpers.RemoveAt(c);
-                                m_ConnectionPoint.Unadvise(d.m_dwCookie);
-                                // b is the count before removal; only when it was one does the
+                            if (helper.m_PercentDoneDelegate != null && helper.m_PercentDoneDelegate.Equals(handler)) {
+                                m_aEventSinkHelpers.RemoveAt(i);
+                                m_ConnectionPoint.Unadvise(helper.m_dwCookie);
+                                // count is the size before removal; only when it was one does the
                                 // provider drop the connection point and list so a later add
                                 // starts over with Init.
-                                if (1 < b) {
+                                if (1 < count) {
                                     break;
                                 }
                                 m_ConnectionPoint = null;
                                 m_aEventSinkHelpers = null;
                                 break;
                             }
-                            c = checked(c + 1);
-                        } while (c < b);
+                            i = checked(i + 1);
+                        } while (i < count);
                     }
                 }
             } finally {
@@ -211,8 +211,8 @@ namespace DGCDRIPSTANDARDLib {
         /// The argument has to implement the connection point container interface, or the cast
         /// throws at construction.
         /// </summary>
-        public _DDGCDRipStandardEvents_EventProvider(object a) {
-            m_ConnectionPointContainer = (System.Runtime.InteropServices.UCOMIConnectionPointContainer)a;
+        public _DDGCDRipStandardEvents_EventProvider(object container) {
+            m_ConnectionPointContainer = (System.Runtime.InteropServices.UCOMIConnectionPointContainer)container;
         }
         /// <summary>
         /// The finalizer unadvises the sinks still listed and drops the connection point.
@@ -221,8 +221,8 @@ namespace DGCDRIPSTANDARDLib {
             System.Threading.Monitor.Enter(this);
             try {
                 if (m_aEventSinkHelpers != null) {
-                    foreach (_DDGCDRipStandardEvents_SinkHelper d in m_aEventSinkHelpers) {
-                        m_ConnectionPoint.Unadvise(d.m_dwCookie);
+                    foreach (_DDGCDRipStandardEvents_SinkHelper helper in m_aEventSinkHelpers) {
+                        m_ConnectionPoint.Unadvise(helper.m_dwCookie);
                     }
                     m_aEventSinkHelpers = null;
                 }

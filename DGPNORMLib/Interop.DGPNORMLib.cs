@@ -64,8 +64,8 @@ namespace DGPNORMLib
         /// </summary>
         private void Init()
         {
-            System.Runtime.InteropServices.UCOMIConnectionPoint tmp = null;
-            System.Guid tmpGuid = new System.Guid(new byte[] {
+            System.Runtime.InteropServices.UCOMIConnectionPoint connectionPoint = null;
+            System.Guid iid = new System.Guid(new byte[] {
                         101, 
                         245, 
                         1, 
@@ -84,8 +84,8 @@ namespace DGPNORMLib
                         1});
             // The GUID built above has to name the outgoing event interface exactly, or the
             // container finds no connection point to advise on.
-            m_ConnectionPointContainer.FindConnectionPoint(ref tmpGuid, out tmp);
-            m_ConnectionPoint = ((System.Runtime.InteropServices.UCOMIConnectionPoint)(tmp));
+            m_ConnectionPointContainer.FindConnectionPoint(ref iid, out connectionPoint);
+            m_ConnectionPoint = connectionPoint;
             m_aEventSinkHelpers = new System.Collections.ArrayList();
         }
         

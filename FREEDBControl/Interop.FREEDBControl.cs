@@ -193,19 +193,19 @@ namespace FREEDBControl {
 					Init();
 
 				__uFREEDB_SinkHelper helper = new __uFREEDB_SinkHelper();
-				int c = 0;
+				int cookie = 0;
 
 				// Advise runs before the delegate is stored, so an event raised in between reaches
 				// a helper with a null delegate and is dropped by the check in ProtocolError.
-				m_ConnectionPoint.Advise(helper, out c);
-				helper.m_dwCookie = c;
+				m_ConnectionPoint.Advise(helper, out cookie);
+				helper.m_dwCookie = cookie;
 				helper.m_ProtocolErrorDelegate = handler;
 				m_aEventSinkHelpers.Add(helper);
 			}
 		}
 
 		public void remove_ProtocolError(__uFREEDB_ProtocolErrorEventHandler handler) {
-			int icookie = 0;
+			int index = 0;
 			lock(this) {
 				// The list is null before the first add and after the last remove.
 				if (m_aEventSinkHelpers == null) {
@@ -214,11 +214,11 @@ namespace FREEDBControl {
 				int count = m_aEventSinkHelpers.Count;
 				if (0 < count) {
 					do {
-						__uFREEDB_SinkHelper helper = (__uFREEDB_SinkHelper) m_aEventSinkHelpers[icookie];
+						__uFREEDB_SinkHelper helper = (__uFREEDB_SinkHelper) m_aEventSinkHelpers[index];
 						// Delegate equality compares target and method. Only the first matching
 						// helper is removed, so a handler added twice needs two removals.
-						if ((helper.m_ProtocolErrorDelegate != null) && (helper.m_ProtocolErrorDelegate.Equals(handler) == true)) {
-							m_aEventSinkHelpers.RemoveAt(icookie);
+						if ((helper.m_ProtocolErrorDelegate != null) && helper.m_ProtocolErrorDelegate.Equals(handler)) {
+							m_aEventSinkHelpers.RemoveAt(index);
 							m_ConnectionPoint.Unadvise(helper.m_dwCookie);
 							// When the last sink goes, both the connection point and the list are
 							// cleared, so a later add runs Init again and rebuilds them.
@@ -228,8 +228,8 @@ namespace FREEDBControl {
 							}
 							break;
 						}
-						 ++icookie;
-					} while (icookie < count);
+						 ++index;
+					} while (index < count);
 				}
 			}
 		}
