@@ -474,5 +474,3 @@ namespace OGGENCLib
     public delegate void _DOggEncEvents_TimeLeftEventHandler(
         [In] System.Double nTime );
 }
-
-#pragma warning restore 1591
